@@ -1,0 +1,154 @@
+Imports System.Drawing.Printing
+
+Public Module PrintHelper
+
+    Private Picture As Image
+    Private PrnPicWidth As Integer
+    Private PrnPicHeight As Integer
+
+    Private Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Integer, ByRef lpRect As RECT) As Integer
+    Private Declare Function BitBlt Lib "gdi32" (ByVal hDCDest As Integer, ByVal XDest As Integer, ByVal YDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hDCSrc As Integer, ByVal XSrc As Integer, ByVal YSrc As Integer, ByVal dwRop As Integer) As Integer
+    Private Declare Function GetWindowDC Lib "user32" (ByVal hWnd As Integer) As Integer
+    Private Structure RECT
+        Public Left As Integer
+        Public Top As Integer
+        Public Right As Integer
+        Public Bottom As Integer
+    End Structure
+
+    Public Sub PrintWindow(ByVal hWnd As Integer)
+
+        Dim printDoc As New PrintDocument()
+
+        Try
+
+            ' The window is captured before the print dialog opens, so the dialog does not appear
+            ' in the image.
+            Picture = CreateImage(hWnd)
+
+            Dim printDlg As New PrintDialog()
+            printDlg.Document = printDoc
+
+            If (printDlg.ShowDialog() = DialogResult.OK) Then
+                Initialize(printDoc, Picture)
+                ' Each call creates a new PrintDocument, and the Finally block disposes it. The
+                ' handler is therefore attached to only one document.
+                AddHandler printDoc.PrintPage, AddressOf printDoc_PrintPage
+                printDoc.Print()
+            End If
+
+        Catch ex As Exception
+
+            DisplayError("PrintWindow")
+
+        Finally
+            printDoc.Dispose()
+        End Try
+
+    End Sub
+
+    Private Sub printDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+
+        ' Zero sizes remain when the capture or Initialize failed, and in that case nothing is
+        ' drawn.
+        If Picture IsNot Nothing And PrnPicWidth > 0 And PrnPicHeight > 0 Then
+            e.Graphics.DrawImage(Picture, 0, 0, PrnPicWidth, PrnPicHeight)
+        End If
+
+    End Sub
+
+    Public Function CreateImage(ByVal hWnd As Integer) As Image
+
+        Dim width As Integer
+        Dim height As Integer
+
+        Try
+            Dim myRect As New RECT
+
+            ' The rectangle covers the whole window, including the title bar and borders. This
+            ' matches GetWindowDC. For example, Left 100 and Right 740 give a width of 640.
+            GetWindowRect(hWnd, myRect)
+            width = myRect.Right - myRect.Left
+            height = myRect.Bottom - myRect.Top
+
+            Dim dest1 As Graphics
+            Dim Temp As Bitmap
+
+            dest1 = System.Drawing.Graphics.FromHdc(GetWindowDC(hWnd))
+            Temp = New Bitmap(width, height, dest1)
+
+            Dim dest2 As Graphics
+            dest2 = Graphics.FromImage(Temp)
+
+            Dim dc1 As IntPtr = dest1.GetHdc()
+            Dim dc2 As IntPtr = dest2.GetHdc()
+
+            BitBlt(dc2, 0, 0, width, height, dc1, 0, 0, &HCC0020)
+
+            ' Both DCs are released before the bitmap is returned. While an HDC is held, the
+            ' Graphics objects cannot be used.
+            dest1.ReleaseHdc(dc1)
+            dest2.ReleaseHdc(dc2)
+
+            Return Temp
+
+        Catch ex As Exception
+
+            DisplayError("GetCurrentPicture")
+            Return Nothing
+
+        End Try
+
+    End Function
+
+    Private Sub Initialize(ByVal printDoc As PrintDocument, ByVal picture As Image)
+
+        Try
+
+            ' The page is turned only when the image is wider than the paper. An image at least as
+            ' tall as it is wide stays portrait.
+            If picture.Width > printDoc.DefaultPageSettings.PaperSize.Width Then
+                If picture.Height >= picture.Width Then printDoc.DefaultPageSettings.Landscape = False Else printDoc.DefaultPageSettings.Landscape = True
+            End If
+
+            Dim PrnWidth As Integer
+            Dim PrnHeight As Integer
+
+            PrnWidth = picture.Width
+            PrnHeight = picture.Height
+
+            Dim PicAspect As Double = picture.Width / picture.Height
+            Dim PrnPageWidth As Integer = printDoc.DefaultPageSettings.PaperSize.Width
+            Dim PrnPageHeight As Integer = printDoc.DefaultPageSettings.PaperSize.Height
+            Dim PageAspect As Double = PrnPageWidth / PrnPageHeight
+
+            ' Images that fit are printed at their own size. Otherwise the image is scaled to keep
+            ' its aspect ratio. For example, 1000x500 on 850x1100 has aspect 2.0 against 0.77, so
+            ' it prints at 850x425.
+            If PrnWidth <= PrnPageWidth And PrnHeight <= PrnPageHeight Then
+
+                PrnPicWidth = PrnWidth
+                PrnPicHeight = PrnHeight
+
+            ElseIf PicAspect >= PageAspect Then
+
+                PrnPicWidth = PrnPageWidth
+                ' The Double result is rounded to an Integer when it is assigned.
+                PrnPicHeight = PrnPageWidth / PicAspect
+
+            Else
+
+                PrnPicHeight = PrnPageHeight
+                PrnPicWidth = PrnPageHeight * PicAspect
+
+            End If
+
+        Catch ex As Exception
+
+            DisplayError("Initialize")
+
+        End Try
+
+    End Sub
+
+End Module

@@ -107,6 +107,69 @@ EventExitSub:
 	End Sub
 	
 	
+	''' <summary>
+	''' Fills UltraGrid3 with one row per component and its adsorption exponent for the current
+	''' reaction and term AdTerm, using numform for the numbers.
+	''' </summary>
+	Private Sub build_AdExp()
+		Dim MaxEntryIndex As Integer
+		Dim comp As String
+		Dim EntryIndex As Integer
+
+		If Reacno = 0 Then Exit Sub
+
+		MaxEntryIndex = Utils.compset.count
+		If MaxEntryIndex <= 0 Then
+			UltraGrid3.Visible = False
+			Exit Sub
+		End If
+		UltraGrid3.Visible = True
+
+		With ultraDataSource_3
+			.Reset()
+			.Band.Columns.Add("Component", GetType(System.String))
+			.Band.Columns.Add("Exponent", GetType(System.String))
+			.Rows.SetCount(MaxEntryIndex)
+		End With
+		UltraGrid3.DataSource = Nothing
+		UltraGrid3.DataSource = ultraDataSource_3
+
+		With UltraGrid3.DisplayLayout.Bands(0)
+			.Columns(0).Header.Caption = "Component"
+			.Columns(1).Header.Caption = "Exponent"
+			.Columns(0).Header.Appearance.TextHAlign = HAlign.Center
+			.Columns(0).Header.Appearance.BackColor = System.Drawing.SystemColors.Control
+			.Columns(1).Header.Appearance.BackColor = System.Drawing.SystemColors.Control
+			.Columns(0).CellActivation = Activation.NoEdit
+			.Columns(0).CellAppearance.TextHAlign = HAlign.Center
+			.Columns(0).CellAppearance.BackColor = System.Drawing.SystemColors.Control
+			.Columns(1).CellAppearance.BackColor = System.Drawing.SystemColors.Window
+			.Columns(1).CellActivation = Activation.AllowEdit
+		End With
+
+		For EntryIndex = 1 To MaxEntryIndex
+			comp = CStr(Utils.compset.Item(EntryIndex))
+			UltraGrid3.Rows(EntryIndex - 1).Cells("Component").Value = comp
+			UltraGrid3.Rows(EntryIndex - 1).Cells("Exponent").Value = VBUtils_class.FormatAsString(ReactObj.ads_exp(comp, Reacno, AdTerm).value, Utils.numform)
+		Next EntryIndex
+		VBUtils_class.ResizeGrid(UltraGrid3)
+	End Sub
+
+	''' <summary>
+	''' Checks an edited Exponent cell of the adsorption grid and stores it into ads_exp for this
+	''' component, reaction and term.
+	''' </summary>
+	Public Sub GridAdExp_ValidateEdit(ByRef gridEdit As UltraGridCell, ByVal rowIndex As Integer, ByVal saveChanges As Boolean)
+		Dim comp As String
+		Dim adexp As Object
+
+		comp = UltraGrid3.Rows.Item(rowIndex).Cells("Component").Value.ToString
+		If gridEdit.Column.Key = "Exponent" Then
+			adexp = ReactObj.ads_exp(comp, Reacno, AdTerm)
+			Utils.GridEdit_CheckandSet(gridEdit, adexp, adexp.Units, Utils.numform, saveChanges)
+		End If
+	End Sub
+
 	Public ReadOnly Property ATVBPrintStyle() As Object
 		Get
 			ATVBPrintStyle = Nothing

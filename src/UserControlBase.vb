@@ -92,7 +92,7 @@ Public Class UserControlBase
         Dim WinTitle As String
         Try
             WinTitle = strHelpWin
-            CallHelp2(ControlContext, HelpFile, HelpID, WinTitle)
+            CallHelp2(ControlContext, HelpFile, "", HelpID, WinTitle)
         Catch
             ' Any failure to open help is reported with this procedure name rather than thrown to
             ' the caller.

@@ -311,4 +311,29 @@ Partial Public Class VBUtils_class
 		End Try
 	End Sub
 
+	'Description of NumericUpDown_CheckandSet
+	'Sub NumericUpDown_CheckandSet(NumericUpDown,Var) - the NumericUpDown twin of
+	' Intbox_CheckandSet: a non-negative integer is stored in Var, anything else warns and
+	' restores the stored value.
+	Sub NumericUpDown_CheckandSet(ByRef textbox As NumericUpDown, ByRef Var As Object)
+		Dim Value As Double
+		If _isSettingValue = True Then Exit Sub
+		_isSettingValue = True
+		Try
+			Editing = False
+			If IsNumeric(textbox.Text) Then
+				Value = CDbl(textbox.Text)
+				If ((Value - Int(Value)) = 0) And (Value >= 0) Then
+					If Var.value <> Value Then Var.value = Value
+					textbox.Text = CStr(Var.value)
+					Exit Sub
+				End If
+			End If
+			ADMsgBox("The value you have entered is not an integer", vbExclamation, Nothing)
+			textbox.Text = CStr(Var.value)
+		Finally
+			_isSettingValue = False
+		End Try
+	End Sub
+
 End Class

@@ -90,7 +90,7 @@ Partial Public Class VBUtils_class
     End Sub
 
     ' Call Help using CAPE-OPEN extensions
-    Public Sub CallHelp2(ByRef ControlContext As Object, ByRef Help_File As String, ByRef Help_Window As String, ByRef Help_ID As Integer, ByRef Form_Name As String)
+    Public Shared Sub CallHelp2(ByRef ControlContext As Object, ByRef Help_File As String, ByRef Help_Window As String, ByRef Help_ID As Integer, ByRef Form_Name As String)
         Dim strHelpFileAndWindow As String
         Dim objSimulation As Object
         ' The parameter shadows the ControlContext field. Simulation is resolved before
@@ -143,7 +143,7 @@ Partial Public Class VBUtils_class
         ReposWindowNP = CBool(lReturn)
     End Function
 
-    Public Sub DisplayError(ByRef Title As String)
+    Public Shared Sub DisplayError(ByRef Title As String)
 
         ' Reads the current Err, so it is meaningful only while an error is set, such as
         ' inside a handler.

@@ -25,9 +25,9 @@ Public Class formUpstreamBlockName
 	Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
 		Dim bFlag As Boolean = False
 		sBlockName = txtname.text
-		Dim GetBlock As New RequestComIUnknown2(AddressOf GetBLK)
-		Dim GetStream As New RequestComIUnknown2(AddressOf GetSTR)
-		Dim GetResolve As New RequestComIUnknown2(AddressOf GetRES)
+		Dim GetBlock As New ComOper(AddressOf GetBLK)
+		Dim GetStream As New ComOper(AddressOf GetSTR)
+		Dim GetResolve As New ComOper(AddressOf GetRES)
         If sBlockName <> "" Then
             ' Tried in order: block, stream, then general resolve. AndAlso stops at the first
             ' lookup that succeeds, so Block holds that result and later lookups never run.

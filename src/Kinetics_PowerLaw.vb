@@ -280,9 +280,9 @@ Public Class Kinetics_PowerLaw
     End Sub
 
     Private Sub cbopactenguom_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbopactenguom.SelectedIndexChanged
-        ' Only the displayed text is refreshed here. The stored units of Act_energy are not
-        ' changed.
-        txtpacteng.Text = Utils.FormatAsString(ReactObj.Act_energy(Reacno).value, Utils.numform)
+        ' Only the displayed text is refreshed, in the newly selected unit. The stored units of
+        ' Act_energy are not changed.
+        txtpacteng.Text = Utils.FormatAsString(ReactObj.Act_energy(Reacno).value(cbopactenguom.Text), Utils.numform)
     End Sub
 
     Private Sub cbopcbasis_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbopcbasis.SelectedIndexChanged
@@ -319,11 +319,11 @@ Public Class Kinetics_PowerLaw
     End Sub
 
     Private Sub cboTrefuom_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboTrefuom.SelectedIndexChanged
-        txtTref.Text = Utils.FormatAsString(ReactObj.To(Reacno).value, Utils.numform)
+        txtTref.Text = Utils.FormatAsString(ReactObj.To(Reacno).value(cboTrefuom.Text), Utils.numform)
     End Sub
 
     Private Sub cboHORuom_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboHORuom.SelectedIndexChanged
-        txtHOR.Text = Utils.FormatAsString(ReactObj.Qhr(Reacno).value, Utils.numform)
+        txtHOR.Text = Utils.FormatAsString(ReactObj.Qhr(Reacno).value(cboHORuom.Text), Utils.numform)
     End Sub
 
     Private Sub chkToterm_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkToterm.CheckStateChanged
@@ -421,9 +421,9 @@ Public Class Kinetics_PowerLaw
             lblprid.Visible = False
             Utils.SetCboText(cboprid, "N/A")
         End If
-        Utils.InitCboUOM(cbopactenguom, ReactObj.Act_energy(Reacno).Units)
-        Utils.InitCboUOM(cboTrefuom, ReactObj.To(Reacno).Units)
-        Utils.InitCboUOM(cboHORuom, ReactObj.Qhr(Reacno).Units)
+        Utils.InitCboUOM(cbopactenguom, ReactObj.Act_energy(Reacno))
+        Utils.InitCboUOM(cboTrefuom, ReactObj.To(Reacno))
+        Utils.InitCboUOM(cboHORuom, ReactObj.Qhr(Reacno))
         txtpreacno.Text = ReactObj.NR.value                                    'IMPORTANT
         'UPDATE 3/10/04 - add FormatAsString method instead of formatting value directly
         txtpprexp.Text = Utils.FormatAsString(ReactObj.pre_exp(Reacno).value, Utils.numform)

@@ -140,8 +140,8 @@ Public Class Kinetics_User
     Private Sub UltraGrid_1_AfterExitEditMode(ByVal sender As Object, ByVal e As EventArgs) Handles UltraGrid_1.AfterExitEditMode
         If UltraGrid_1.ActiveCell IsNot Nothing Then
             If UltraGrid_1.ActiveCell.Value IsNot Nothing Then
-                Table1_ValidateEdit(UltraGrid_1.ActiveCell, UltraGrid_1.ActiveCell.Column.Index, UltraGrid_1.ActiveCell.Row.Index, _saveChange)
-                _saveChange = True
+                Table1_ValidateEdit(UltraGrid_1.ActiveCell, UltraGrid_1.ActiveCell.Column.Index, UltraGrid_1.ActiveCell.Row.Index, _saveChangeforUltraGrid_1)
+                _saveChangeforUltraGrid_1 = True
             End If
         End If
     End Sub
@@ -569,8 +569,8 @@ Public Class Kinetics_User
     Public Sub UltraGrid_2AfterExitEditMode(ByVal sender As Object, ByVal e As EventArgs) Handles UltraGrid_2.AfterExitEditMode
         If UltraGrid_2.ActiveCell IsNot Nothing Then
             If UltraGrid_2.ActiveCell.Value IsNot Nothing Then
-                Table2_ValidateEdit(UltraGrid_2.ActiveCell, UltraGrid_2.ActiveCell.Column.Index, UltraGrid_2.ActiveCell.Row.Index, _saveChange)
-                _saveChange = True
+                Table2_ValidateEdit(UltraGrid_2.ActiveCell, UltraGrid_2.ActiveCell.Column.Index, UltraGrid_2.ActiveCell.Row.Index, _saveChangeforUltraGrid2)
+                _saveChangeforUltraGrid2 = True
             End If
         End If
     End Sub
@@ -582,7 +582,7 @@ Public Class Kinetics_User
                 ' Row is the grid's 0-based index, so Row < NInt admits parameter numbers 1 to
                 ' NInt. For example, with NInt 2, rows 0 and 1 are stored and row 2 is blanked.
                 If Row < ReactObj.NInt.value Then
-                    gvar = ReactObj.drint(UltraGrid_2.Rows(Row).Cells(0))
+                    gvar = ReactObj.drint(UltraGrid_2.Rows(Row).Cells(0).Value)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                 Else
                     saveChanges = True
@@ -590,7 +590,7 @@ Public Class Kinetics_User
                 End If
             Case 2
                 If Row < ReactObj.NRel.value Then
-                    gvar = ReactObj.drreal(UltraGrid_2.Rows(Row).Cells(0))
+                    gvar = ReactObj.drreal(UltraGrid_2.Rows(Row).Cells(0).Value)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                 Else
                     saveChanges = True
@@ -682,8 +682,8 @@ Public Class Kinetics_User
     Public Sub UltraGrid_3AfterExitEditMode(ByVal sender As Object, ByVal e As EventArgs) Handles UltraGrid_3.AfterExitEditMode
         If UltraGrid_3.ActiveCell IsNot Nothing Then
             If UltraGrid_3.ActiveCell.Value IsNot Nothing Then
-                Table3_ValidateEdit(UltraGrid_3.ActiveCell, UltraGrid_3.ActiveCell.Column.Index, UltraGrid_3.ActiveCell.Row.Index, _saveChange)
-                _saveChange = True
+                Table3_ValidateEdit(UltraGrid_3.ActiveCell, UltraGrid_3.ActiveCell.Column.Index, UltraGrid_3.ActiveCell.Row.Index, _saveChangeforUltraGrid3)
+                _saveChangeforUltraGrid3 = True
             End If
         End If
     End Sub
@@ -694,7 +694,7 @@ Public Class Kinetics_User
                 ' The block grid uses the same 0-based test as Table2_ValidateEdit: Row < NBInt
                 ' covers block parameters 1 to NBInt.
                 If Row < ReactObj.NBInt.value Then
-                    gvar = ReactObj.dblkint(UltraGrid_3.Rows(Row).Cells(0))
+                    gvar = ReactObj.dblkint(UltraGrid_3.Rows(Row).Cells(0).Value)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                 Else
                     saveChanges = True
@@ -704,8 +704,8 @@ Public Class Kinetics_User
                 If Row < ReactObj.NBRel.value Then
                     ' The cell text is assigned to the block real before GridEdit_CheckandSet runs
                     ' on it.
-                    ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0)).value = UltraGrid_3.Rows(Row).Cells(2).Text
-                    gvar = ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0))
+                    ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0).Value).value = UltraGrid_3.Rows(Row).Cells(2).Text
+                    gvar = ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0).Value)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                 Else
                     saveChanges = True

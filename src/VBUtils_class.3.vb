@@ -313,24 +313,22 @@ Partial Public Class VBUtils_class
 
 	'Description of NumericUpDown_CheckandSet
 	'Sub NumericUpDown_CheckandSet(NumericUpDown,Var) - the NumericUpDown twin of
-	' Intbox_CheckandSet: a non-negative integer is stored in Var, anything else warns and
-	' restores the stored value.
+	' Intbox_CheckandSet: a non-negative integer value is stored in Var, anything else warns
+	' and restores the stored value. The box's Value is read, since its text is only brought
+	' up to date after ValueChanged.
 	Sub NumericUpDown_CheckandSet(ByRef textbox As NumericUpDown, ByRef Var As Object)
 		Dim Value As Double
 		If _isSettingValue = True Then Exit Sub
 		_isSettingValue = True
 		Try
 			Editing = False
-			If IsNumeric(textbox.Text) Then
-				Value = CDbl(textbox.Text)
-				If ((Value - Int(Value)) = 0) And (Value >= 0) Then
-					If Var.value <> Value Then Var.value = Value
-					textbox.Text = CStr(Var.value)
-					Exit Sub
-				End If
+			Value = textbox.Value
+			If ((Value - Int(Value)) = 0) And (Value >= 0) Then
+				If Var.value <> Value Then Var.value = Value
+				Exit Sub
 			End If
 			ADMsgBox("The value you have entered is not an integer", vbExclamation, Nothing)
-			textbox.Text = CStr(Var.value)
+			textbox.Value = Var.value
 		Finally
 			_isSettingValue = False
 		End Try

@@ -2,6 +2,7 @@ Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
+Imports Infragistics.Win.UltraWinGrid
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -88,5 +89,51 @@ Public Module Ui
             found.AddRange(AllControls(c))
         Next
         Return found
+    End Function
+
+    ''' <summary>The control of that name on the form.</summary>
+    Public Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return CType(parent.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Presses a key on a control as the message loop hands it on: first to its
+    ''' pre-processing (command keys), then to the control.</summary>
+    Public Sub Press(target As Control, key As Keys)
+        Dim msg = Message.Create(target.Handle, &H100, New IntPtr(CInt(key)), IntPtr.Zero)
+        If Not target.PreProcessMessage(msg) Then
+            Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
+            onKeyDown.Invoke(target, {New KeyEventArgs(key)})
+        End If
+        Pump(50)
+    End Sub
+
+    ''' <summary>Clicks a control as the mouse does.</summary>
+    Public Sub Click(target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {EventArgs.Empty})
+        Pump(50)
+    End Sub
+
+    ''' <summary>Edits a grid cell as a person does: opens its editor as a double-click does,
+    ''' types the text and ends with the key (Return keeps the edit, Escape drops it).</summary>
+    Public Sub EditCell(grid As UltraGrid, row As Integer, column As Object, text As String, Optional key As Keys = Keys.Return)
+        grid.Focus()
+        grid.ActiveCell = grid.Rows(row).Cells(column)
+        DynamicsShared.VBUtils_class.EnterGridEditMode(grid)
+        Dim editor = CType(grid.Controls(0), DataGridView).EditingControl
+        editor.Text = text
+        Press(editor, key)
+    End Sub
+
+    ''' <summary>Types text into a box and leaves it, as a person moving on to the next field.</summary>
+    Public Sub Enter(box As Control, text As String, nextControl As Control)
+        box.Focus()
+        box.Text = text
+        nextControl.Focus()
+        Pump(50)
+    End Sub
+
+    ''' <summary>The texts of the grid's column, row by row.</summary>
+    Public Function Column(grid As UltraGrid, key As String) As String()
+        Return grid.Rows.Select(Function(r) CStr(r.Cells(key).Value)).ToArray()
     End Function
 End Module

@@ -47,13 +47,6 @@ Namespace Infragistics.Win.UltraWinDataSource
             Add(column)
             Return column
         End Function
-
-        Public Function IndexOf(key As String) As Integer
-            For i As Integer = 0 To Count - 1
-                If String.Equals(Item(i).Key, key, StringComparison.OrdinalIgnoreCase) Then Return i
-            Next
-            Return -1
-        End Function
     End Class
 
     ''' <summary>The rows: each holds one value per column of the band.</summary>

@@ -170,7 +170,6 @@ Public Class Kinetics_User
             Index = UltraGrid_1.Rows(Row).Cells(0).Value.ToString
             Select Case coloum
                 Case 1
-                    ReactObj.coef(Index, Reacno).value = UltraGrid_1.Rows(Row).Cells(1).Text
                     gvar = ReactObj.coef(Index, Reacno)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                     ' This rebuilds the reaction labels with the new coefficient and reselects
@@ -702,9 +701,6 @@ Public Class Kinetics_User
                 End If
             Case 2
                 If Row < ReactObj.NBRel.value Then
-                    ' The cell text is assigned to the block real before GridEdit_CheckandSet runs
-                    ' on it.
-                    ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0).Value).value = UltraGrid_3.Rows(Row).Cells(2).Text
                     gvar = ReactObj.dblkreal(UltraGrid_3.Rows(Row).Cells(0).Value)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                 Else

@@ -1,0 +1,90 @@
+Imports DynamicsShared
+Imports HostSimulator
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>The LHHW dialog, opened on the stand-in host as the host opens it.</summary>
+Public Class LhhwTests
+
+    Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_LHHW))
+        Ui.Run(Sub()
+                   Dim dialog As New Kinetics_LHHW With {.ControlContext = context}
+                   Try
+                       dialog.Show()
+                       Ui.Pump()
+                       body(dialog)
+                   Finally
+                       dialog.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DrivingForceAndAdsorptionTabsReadAndWriteTheirTerms()
+        Dim context As New HostContext("KineticsEst", {"A", "B"})
+        Dim reactions = context.LHW(1)
+        reactions.kdr1(1, 2).value = 3
+        reactions.kdr2(1, 2).value = 4
+        reactions.dr_exp1("B", 1).value = 1
+        reactions.dr_exp2("B", 1).value = 2
+        reactions.NTerm.value = 2
+        reactions.kad(1, 2, 1).value = 6
+        reactions.ads_exp("A", 1, 2).value = 0.5
+        WithDialog(context,
+            Sub(dialog)
+                Dim driveGrid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid2")
+                Dim adsorptionGrid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid3")
+                dialog.SSTab.SelectedIndex = 2
+                Assert.Equal("3.0", dialog._txtDriveConst_1.Text)
+                Assert.Equal({"0.0", "1.0"}, Ui.Column(driveGrid, "Exponent"))
+                dialog.cboDriveTerm.SelectedItem = "Term 2"
+                Assert.Equal("4.0", dialog._txtDriveConst_1.Text)
+                Assert.Equal({"0.0", "2.0"}, Ui.Column(driveGrid, "Exponent"))
+                Ui.EditCell(driveGrid, 0, "Exponent", "1.5")
+                Assert.Equal(1.5, reactions.dr_exp2("A", 1).value)
+                Ui.Enter(dialog._txtDriveConst_3, "9", dialog._txtDriveConst_2)
+                Assert.Equal(9.0, reactions.kdr2(1, 4).value)
+
+                dialog.SSTab.SelectedIndex = 3
+                Assert.Equal({" 1", " 2"}, dialog.cboAdTerm.Items.Cast(Of String)())
+                dialog.cboAdTerm.SelectedIndex = 1
+                Assert.Equal("6.0", dialog._txtAdConst_0.Text)
+                Assert.Equal({"0.5", "0.0"}, Ui.Column(adsorptionGrid, "Exponent"))
+                Ui.EditCell(adsorptionGrid, 1, "Exponent", "2")
+                Assert.Equal(2.0, reactions.ads_exp("B", 1, 2).value)
+                Assert.Equal(0.0, reactions.ads_exp("B", 1, 1).value)
+                Ui.Enter(dialog._txtAdConst_2, "7", dialog._txtAdConst_1)
+                Assert.Equal(7.0, reactions.kad(1, 2, 3).value)
+                Ui.Enter(dialog.txtAdPower, "2", dialog._txtAdConst_1)
+                Assert.Equal(2.0, reactions.ads_pow(1).value)
+
+                Ui.Find(Of NumericUpDown)(dialog, "txtAdTermNo").Value = 3
+                Ui.Pump()
+                Assert.Equal(3.0, reactions.NTerm.value)
+                Assert.Equal(3, dialog.cboAdTerm.Items.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GeneralAndKineticsTabsShowTheChosenUnit()
+        Dim context As New HostContext("KineticsEst", {"A", "B"})
+        Dim reactions = context.LHW(1)
+        reactions.coef("A", 1).value = -1
+        reactions.coef("B", 1).value = 1
+        reactions.To(1).value = 373.15
+        WithDialog(context,
+            Sub(dialog)
+                Assert.Equal(" 1:    A --> B", dialog.cbopreaction.Items(0))
+                dialog.SSTab.SelectedIndex = 1
+                Assert.Equal("373.15", dialog.txtTref.Text)
+                dialog.cboTrefuom.SelectedItem = "C"
+                Assert.Equal("100.0", dialog.txtTref.Text)
+                Ui.Click(dialog.chkToterm)
+                Ui.Enter(dialog.txtTref, "50", dialog.txtptexp)
+                Assert.Equal(323.15, CDbl(reactions.To(1).value), 6)
+                dialog.SSTab.SelectedIndex = 0
+                Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid1"), 1, "Coefficient", "2")
+                Assert.Equal(" 1:    A -->  2.B", dialog.cbopreaction.Items(0))
+            End Sub)
+    End Sub
+
+End Class

@@ -61,7 +61,7 @@ Public Module Ui
                     For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f)).ToList()
                         seen.Add(box)
                         shown.Add(MessageOf(box))
-                        If shown.Count > replies.Length Then Continue For
+                        If shown.Count > replies.Length Then box.Close() : Continue For
                         Dim reply = replies(shown.Count - 1)
                         Dim controls = AllControls(box)
                         Dim input = controls.OfType(Of TextBox)().FirstOrDefault()

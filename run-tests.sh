@@ -13,6 +13,7 @@ if [ -n "$missing" ]; then
 fi
 
 dotnet build tests/DynamicsShared.Tests.vbproj -c Release -nologo -v q
+dotnet build example/Example.vbproj -c Release -nologo -v q
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 results="$(mktemp -d)/results.xml"
 status=0

@@ -97,12 +97,11 @@ Public Module Ui
     End Function
 
     ''' <summary>Presses a key on a control as the message loop hands it on: first to its
-    ''' pre-processing (command keys), then to the control.</summary>
+    ''' pre-processing (command keys), then to the control's window procedure.</summary>
     Public Sub Press(target As Control, key As Keys)
         Dim msg = Message.Create(target.Handle, &H100, New IntPtr(CInt(key)), IntPtr.Zero)
         If Not target.PreProcessMessage(msg) Then
-            Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic)
-            onKeyDown.Invoke(target, {New KeyEventArgs(key)})
+            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {msg})
         End If
         Pump(50)
     End Sub

@@ -12,6 +12,7 @@ if [ -n "$missing" ]; then
     DEBIAN_FRONTEND=noninteractive apt-get install -y $missing
 fi
 
+make -C stubs/win32 -s
 dotnet build tests/DynamicsShared.Tests.vbproj -c Release -nologo -v q
 dotnet build example/Example.vbproj -c Release -nologo -v q
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"

@@ -1,6 +1,7 @@
 Imports System.Collections.Concurrent
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
+Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports Infragistics.Win.UltraWinGrid
 
@@ -96,14 +97,12 @@ Public Module Ui
         Return CType(parent.Controls.Find(name, True).Single(), T)
     End Function
 
-    ''' <summary>Presses a key on a control as the message loop hands it on: first to its
-    ''' pre-processing (command keys), then to the control's window procedure.</summary>
+    ''' <summary>Presses a key on a control: the key goes through the X server (the stand-in for
+    ''' the Windows DLLs replays it there), as a key of the keyboard does.</summary>
     Public Sub Press(target As Control, key As Keys)
-        Dim msg = Message.Create(target.Handle, &H100, New IntPtr(CInt(key)), IntPtr.Zero)
-        If Not target.PreProcessMessage(msg) Then
-            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {msg})
-        End If
-        Pump(50)
+        target.Focus()
+        DynamicsShared.VBUtils_class.PressKey(CByte(key))
+        Pump(250)
     End Sub
 
     ''' <summary>Clicks a control as the mouse does.</summary>
@@ -134,5 +133,30 @@ Public Module Ui
     ''' <summary>The texts of the grid's column, row by row.</summary>
     Public Function Column(grid As UltraGrid, key As String) As String()
         Return grid.Rows.Select(Function(r) CStr(r.Cells(key).Value)).ToArray()
+    End Function
+
+    <DllImport("libc")> Private Function dup(fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function dup2(fd As Integer, fd2 As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Function close(fd As Integer) As Integer
+    End Function
+
+    ''' <summary>What action writes to the process's standard output, native code included.</summary>
+    Public Function StandardOutput(action As Action) As String
+        Dim file = IO.Path.GetTempFileName()
+        Console.Out.Flush()
+        Dim saved = dup(1)
+        Using stream As New IO.FileStream(file, IO.FileMode.Create)
+            dup2(stream.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+            Try
+                action()
+                Console.Out.Flush()
+            Finally
+                dup2(saved, 1)
+                close(saved)
+            End Try
+        End Using
+        Return IO.File.ReadAllText(file)
     End Function
 End Module

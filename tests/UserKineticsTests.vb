@@ -24,6 +24,7 @@ Public Class UserKineticsTests
         Dim reactions = context.usr(1)
         WithDialog(context,
             Sub(dialog)
+                dialog.usrtab.SelectedIndex = 0
                 Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid_1"), 0, 1, "-1")
                 Assert.Equal(-1.0, reactions.coef("A", 1).value)
                 Assert.Equal(" 1:    A --> ", dialog.cbopreaction.Items(0))
@@ -61,6 +62,7 @@ Public Class UserKineticsTests
         reactions.drreal(1).value = 3
         WithDialog(context,
             Sub(dialog)
+                dialog.usrtab.SelectedIndex = 0
                 Dim stoichiometry = Ui.Find(Of UltraGrid)(dialog, "UltraGrid_1")
                 Ui.EditCell(stoichiometry, 1, 1, "5", Keys.Escape)
                 Assert.Equal(0.0, reactions.coef("B", 1).value)

@@ -517,8 +517,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         ''' <summary>Raises the grid's KeyDown for a key pressed in the grid or in its cell editor.</summary>
-        Friend Function RaiseKeyDown(keyData As Keys) As Boolean
-            Dim e As New KeyEventArgs(keyData)
+        Friend Function RaiseKeyDown(e As KeyEventArgs) As Boolean
             OnKeyDown(e)
             Return e.Handled
         End Function
@@ -530,8 +529,8 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
     End Class
 
-    ''' <summary>The DataGridView inside the grid; every key goes to the grid's KeyDown first,
-    ''' as a key in the grid's cell editor does.</summary>
+    ''' <summary>The DataGridView inside the grid; its keys, and those of its cell editor, go to
+    ''' the grid's KeyDown first.</summary>
     Friend Class GridView
         Inherits DataGridView
         Private ReadOnly owner As UltraGrid
@@ -541,9 +540,19 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-            If owner.RaiseKeyDown(keyData) Then Return True
+            If Not IsCurrentCellInEditMode AndAlso owner.RaiseKeyDown(New KeyEventArgs(keyData)) Then Return True
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
+
+        Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+            RemoveHandler e.Control.KeyDown, AddressOf Editor_KeyDown
+            AddHandler e.Control.KeyDown, AddressOf Editor_KeyDown
+            MyBase.OnEditingControlShowing(e)
+        End Sub
+
+        Private Sub Editor_KeyDown(sender As Object, e As KeyEventArgs)
+            owner.RaiseKeyDown(e)
+        End Sub
     End Class
 
 End Namespace

@@ -6,7 +6,7 @@ Imports HostSimulator
 ''' library's dialogs, hands it the ControlContext and shows it.
 ''' </summary>
 Module Program
-    Private Const Usage As String = "usage: Example.exe powerlaw|lhhw|user|upstream|control [--components A,B,C] [--sets N] [--blocks B1,B2] [--streams S1,S2]"
+    Private Const Usage As String = "usage: Example.exe powerlaw|lhhw|user|upstream|control [print] [--components A,B,C] [--sets N] [--blocks B1,B2] [--streams S1,S2]"
 
     Sub Main(args As String())
         Dim sets = CInt(Arg(args, "--sets", "1"))
@@ -23,11 +23,13 @@ Module Program
                 window = New Kinetics_User With {.ControlContext = context}
             Case "upstream"
                 Dim upstream As New formUpstreamBlockName With {.ControlContext = context}
-                upstream.ShowDialog()
-                Console.WriteLine("sBlockName = " & upstream.sBlockName)
-                Console.WriteLine("Block = " & If(upstream.Block Is Nothing, "Nothing", CStr(upstream.Block.name)))
-                Console.WriteLine("bCancel = " & upstream.bCancel)
-                Return
+                AddHandler upstream.FormClosed,
+                    Sub()
+                        Console.WriteLine("sBlockName = " & upstream.sBlockName)
+                        Console.WriteLine("Block = " & If(upstream.Block Is Nothing, "Nothing", CStr(upstream.Block.name)))
+                        Console.WriteLine("bCancel = " & upstream.bCancel)
+                    End Sub
+                window = upstream
             Case "control"
                 Dim control As New UserControlBase With {.Dock = DockStyle.Fill}
                 window = New Form With {.Text = "UserControlBase (F1 for help)", .ClientSize = control.Size}
@@ -42,6 +44,15 @@ Module Program
                 Environment.Exit(2)
                 Return
         End Select
+        If args.Contains("print") Then
+            ' As the host's Print command: once the dialog is on screen and painted, print its window.
+            Dim printTimer As New Timer With {.Interval = 1000}
+            AddHandler printTimer.Tick, Sub()
+                                            printTimer.Stop()
+                                            PrintHelper.PrintWindow(window.Handle.ToInt32())
+                                        End Sub
+            AddHandler window.Shown, Sub() printTimer.Start()
+        End If
         Application.Run(window)
     End Sub
 

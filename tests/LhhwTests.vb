@@ -6,16 +6,7 @@ Imports Infragistics.Win.UltraWinGrid
 Public Class LhhwTests
 
     Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_LHHW))
-        Ui.Run(Sub()
-                   Dim dialog As New Kinetics_LHHW With {.ControlContext = context}
-                   Try
-                       dialog.Show()
-                       Ui.Pump()
-                       body(dialog)
-                   Finally
-                       dialog.Close()
-                   End Try
-               End Sub)
+        Ui.WithDialog(Function() New Kinetics_LHHW With {.ControlContext = context}, body)
     End Sub
 
     <Fact>

@@ -7,16 +7,7 @@ Public Class LimitTests
 
     Private Shared Sub WithDialog(body As Action(Of Kinetics_PowerLaw, ReactionSet))
         Dim context As New HostContext("KineticsEst", {"A", "B"})
-        Ui.Run(Sub()
-                   Dim dialog As New Kinetics_PowerLaw With {.ControlContext = context}
-                   Try
-                       dialog.Show()
-                       Ui.Pump()
-                       body(dialog, context.pow(1))
-                   Finally
-                       dialog.Close()
-                   End Try
-               End Sub)
+        Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context}, Sub(dialog) body(dialog, context.pow(1)))
     End Sub
 
     <Fact>

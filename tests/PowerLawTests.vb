@@ -6,16 +6,8 @@ Imports Infragistics.Win.UltraWinGrid
 Public Class PowerLawTests
 
     Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_PowerLaw, UltraGrid))
-        Ui.Run(Sub()
-                   Dim dialog As New Kinetics_PowerLaw With {.ControlContext = context}
-                   Try
-                       dialog.Show()
-                       Ui.Pump()
-                       body(dialog, Ui.Find(Of UltraGrid)(dialog, "UltraGrid1"))
-                   Finally
-                       dialog.Close()
-                   End Try
-               End Sub)
+        Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context},
+                      Sub(dialog) body(dialog, Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")))
     End Sub
 
     <Fact>

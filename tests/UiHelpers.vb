@@ -159,4 +159,18 @@ Public Module Ui
         End Using
         Return IO.File.ReadAllText(file)
     End Function
+
+    ''' <summary>On the UI thread: makes the dialog, shows it, runs body on it and closes it.</summary>
+    Public Sub WithDialog(Of T As Form)(makeDialog As Func(Of T), body As Action(Of T))
+        Run(Sub()
+                Dim dialog = makeDialog()
+                Try
+                    dialog.Show()
+                    Pump()
+                    body(dialog)
+                Finally
+                    dialog.Close()
+                End Try
+            End Sub)
+    End Sub
 End Module

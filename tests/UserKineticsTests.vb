@@ -6,16 +6,7 @@ Imports Infragistics.Win.UltraWinGrid
 Public Class UserKineticsTests
 
     Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_User))
-        Ui.Run(Sub()
-                   Dim dialog As New Kinetics_User With {.ControlContext = context}
-                   Try
-                       dialog.Show()
-                       Ui.Pump()
-                       body(dialog)
-                   Finally
-                       dialog.Close()
-                   End Try
-               End Sub)
+        Ui.WithDialog(Function() New Kinetics_User With {.ControlContext = context}, body)
     End Sub
 
     <Fact>

@@ -35,10 +35,6 @@ Module Program
                 window = New Form With {.Text = "UserControlBase (F1 for help)", .ClientSize = control.Size}
                 window.Controls.Add(control)
                 control.ControlContext = context
-                ' Windows turns F1 into WM_HELP for the focused control; Mono's X11 driver does
-                ' not, so the host window hands F1 on to the control's help.
-                window.KeyPreview = True
-                AddHandler window.KeyDown, Sub(sender, e) If e.KeyCode = Keys.F1 Then control.OpenHelp()
             Case Else
                 Console.Error.WriteLine(Usage)
                 Environment.Exit(2)

@@ -83,10 +83,7 @@ Public Class UpstreamAndControlTests
                        Dim console = System.Console.Out
                        System.Console.SetOut(output)
                        Try
-                           ' F1 reaches a window as WM_HELP, which Mono's X11 driver does not make from the
-                           ' key, so the message itself is handed to the control.
-                           Dim help = Message.Create(control.Handle, &H53, IntPtr.Zero, IntPtr.Zero)
-                           GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {help})
+                           Ui.Press(control, Keys.F1)
                        Finally
                            System.Console.SetOut(console)
                        End Try

@@ -5,7 +5,7 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>The LHHW dialog, opened on the stand-in host as the host opens it.</summary>
 Public Class LhhwTests
 
-    Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_LHHW))
+    Private Shared Sub WithDialog(context As HostContext, body As Func(Of Kinetics_LHHW, Task))
         Ui.WithDialog(Function() New Kinetics_LHHW With {.ControlContext = context}, body)
     End Sub
 
@@ -21,7 +21,7 @@ Public Class LhhwTests
         reactions.kad(1, 2, 1).value = 6
         reactions.ads_exp("A", 1, 2).value = 0.5
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 Dim driveGrid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid2")
                 Dim adsorptionGrid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid3")
                 dialog.SSTab.SelectedIndex = 2
@@ -30,7 +30,7 @@ Public Class LhhwTests
                 dialog.cboDriveTerm.SelectedItem = "Term 2"
                 Assert.Equal("4.0", dialog._txtDriveConst_1.Text)
                 Assert.Equal({"0.0", "2.0"}, Ui.Column(driveGrid, "Exponent"))
-                Ui.EditCell(driveGrid, 0, "Exponent", "1.5")
+                Await Ui.EditCell(driveGrid, 0, "Exponent", "1.5")
                 Assert.Equal(1.5, reactions.dr_exp2("A", 1).value)
                 Ui.Enter(dialog._txtDriveConst_3, "9", dialog._txtDriveConst_2)
                 Assert.Equal(9.0, reactions.kdr2(1, 4).value)
@@ -40,7 +40,10 @@ Public Class LhhwTests
                 dialog.cboAdTerm.SelectedIndex = 1
                 Assert.Equal("6.0", dialog._txtAdConst_0.Text)
                 Assert.Equal({"0.5", "0.0"}, Ui.Column(adsorptionGrid, "Exponent"))
-                Ui.EditCell(adsorptionGrid, 1, "Exponent", "2")
+                ' The edit ends with a click on another cell.
+                Await Ui.EditCell(adsorptionGrid, 1, "Exponent", "2", Keys.None)
+                adsorptionGrid.ActiveCell = adsorptionGrid.Rows(0).Cells("Exponent")
+                Await Ui.Wait()
                 Assert.Equal(2.0, reactions.ads_exp("B", 1, 2).value)
                 Assert.Equal(0.0, reactions.ads_exp("B", 1, 1).value)
                 Ui.Enter(dialog._txtAdConst_2, "7", dialog._txtAdConst_1)
@@ -49,10 +52,10 @@ Public Class LhhwTests
                 Assert.Equal(2.0, reactions.ads_pow(1).value)
 
                 Ui.Find(Of NumericUpDown)(dialog, "txtAdTermNo").Value = 3
-                Ui.Pump()
+                Await Ui.Wait()
                 Assert.Equal(3.0, reactions.NTerm.value)
                 Assert.Equal(3, dialog.cboAdTerm.Items.Count)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
@@ -63,7 +66,7 @@ Public Class LhhwTests
         reactions.coef("B", 1).value = 1
         reactions.To(1).value = 373.15
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 Assert.Equal(" 1:    A --> B", dialog.cbopreaction.Items(0))
                 dialog.SSTab.SelectedIndex = 1
                 Assert.Equal("373.15", dialog.txtTref.Text)
@@ -73,9 +76,22 @@ Public Class LhhwTests
                 Ui.Enter(dialog.txtTref, "50", dialog.txtptexp)
                 Assert.Equal(323.15, CDbl(reactions.To(1).value), 6)
                 dialog.SSTab.SelectedIndex = 0
-                Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid1"), 1, "Coefficient", "2")
+                Await Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid1"), 1, "Coefficient", "2")
                 Assert.Equal(" 1:    A -->  2.B", dialog.cbopreaction.Items(0))
-            End Sub)
+            End Function)
+    End Sub
+
+    <Fact>
+    Public Sub TheDrivingForceGridIsReadableOnceItsTabIsShown()
+        WithDialog(New HostContext("KineticsEst", {"A", "B"}),
+            Async Function(dialog)
+                dialog.SSTab.SelectedIndex = 2
+                Await Ui.Wait()
+                Dim grid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid2")
+                For Each gridColumn In grid.DisplayLayout.Bands(0).Columns
+                    Assert.InRange(gridColumn.Width, TextRenderer.MeasureText(gridColumn.Header.Caption, grid.Font).Width, grid.Width)
+                Next
+            End Function)
     End Sub
 
 End Class

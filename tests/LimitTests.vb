@@ -5,15 +5,15 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>Number boxes and grid cells checked against a variable's limits (power-law dialog).</summary>
 Public Class LimitTests
 
-    Private Shared Sub WithDialog(body As Action(Of Kinetics_PowerLaw, ReactionSet))
+    Private Shared Sub WithDialog(body As Func(Of Kinetics_PowerLaw, ReactionSet, Task))
         Dim context As New HostContext("KineticsEst", {"A", "B"})
-        Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context}, Sub(dialog) body(dialog, context.pow(1)))
+        Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context}, Function(dialog) body(dialog, context.pow(1)))
     End Sub
 
     <Fact>
     Public Sub ATextEntryIsCheckedAgainstTheLimits()
         WithDialog(
-            Sub(dialog, reactions)
+            Async Function(dialog, reactions)
                 Dim k = reactions.pre_exp(1)
                 k.value = 2
                 k.Lower = 1
@@ -36,35 +36,35 @@ Public Class LimitTests
                 Assert.StartsWith("Value is above upper limit of  10", shown.Single())
                 Assert.Equal(0.5, k.value)
                 Assert.Equal("0.5", dialog.txtpprexp.Text)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
     Public Sub AGridEntryIsCheckedAgainstTheLimits()
         WithDialog(
-            Sub(dialog, reactions)
+            Async Function(dialog, reactions)
                 Dim grid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")
                 Dim coefficient = reactions.coef("B", 1)
                 coefficient.value = 1
                 coefficient.Lower = -10
                 coefficient.Upper = 10
                 Assert.Equal({"The value you have entered  for pow(1).coef(""B"",1) is not numeric"},
-                             Ui.Answering(Sub() Ui.EditCell(grid, 1, "Coefficient", "x"), "OK"))
+                             Await Ui.Answering(Function() Ui.EditCell(grid, 1, "Coefficient", "x"), "OK"))
                 Assert.Equal("1.0", grid.Rows(1).Cells("Coefficient").Value)
 
-                Dim shown = Ui.Answering(Sub() Ui.EditCell(grid, 1, "Coefficient", "20"), "Yes")
+                Dim shown = Await Ui.Answering(Function() Ui.EditCell(grid, 1, "Coefficient", "20"), "Yes")
                 Assert.StartsWith("Value is above upper limit of  10", shown.Single())
                 Assert.Equal(10.0, coefficient.value)
                 Assert.Equal("10.0", grid.Rows(1).Cells("Coefficient").Value)
 
-                Ui.Answering(Sub() Ui.EditCell(grid, 1, "Coefficient", "-20"), "No", "-30")
+                Await Ui.Answering(Function() Ui.EditCell(grid, 1, "Coefficient", "-20"), "No", "-30")
                 Assert.Equal(-30.0, coefficient.Lower)
                 Assert.Equal(-20.0, coefficient.value)
 
-                Ui.Answering(Sub() Ui.EditCell(grid, 1, "Coefficient", "-50"), "Cancel")
+                Await Ui.Answering(Function() Ui.EditCell(grid, 1, "Coefficient", "-50"), "Cancel")
                 Assert.Equal(-20.0, coefficient.value)
                 Assert.Equal("-20.0", grid.Rows(1).Cells("Coefficient").Value)
-            End Sub)
+            End Function)
     End Sub
 
 End Class

@@ -5,9 +5,9 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>The power-law dialog, opened on the stand-in host as the host opens it.</summary>
 Public Class PowerLawTests
 
-    Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_PowerLaw, UltraGrid))
+    Private Shared Sub WithDialog(context As HostContext, body As Func(Of Kinetics_PowerLaw, UltraGrid, Task))
         Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context},
-                      Sub(dialog) body(dialog, Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")))
+                      Function(dialog) body(dialog, Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")))
     End Sub
 
     <Fact>
@@ -22,7 +22,7 @@ Public Class PowerLawTests
         reactions.rphase(2).value = "V"
         reactions.Act_energy(2).value = 80
         WithDialog(context,
-            Sub(dialog, grid)
+            Async Function(dialog, grid)
                 Assert.Equal({" 1:     2.A --> B", " 2:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
                 Assert.Equal({"-2.0", "1.0", "0.0"}, Ui.Column(grid, "Coefficient"))
 
@@ -33,7 +33,7 @@ Public Class PowerLawTests
                 Assert.Equal("Vapor", dialog.cbopreacph.Text)
                 Assert.Equal("298.15", dialog.txtTref.Text)
 
-                Ui.EditCell(grid, 2, "Coefficient", "2")
+                Await Ui.EditCell(grid, 2, "Coefficient", "2", Keys.Tab)
                 Assert.Equal(2.0, reactions.coef("C", 2).value)
                 Assert.Equal(" 2:     -->  2.C", dialog.cbopreaction.Items(1))
 
@@ -49,21 +49,21 @@ Public Class PowerLawTests
                 Assert.Equal(7.5, reactions.pre_exp(2).value)
 
                 Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").Value = 3
-                Ui.Pump()
+                Await Ui.Wait()
                 Assert.Equal(3.0, reactions.NR.value)
                 Assert.Equal(3, dialog.cbopreaction.Items.Count)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
     Public Sub WarnsOfAReactantWithAZeroExponent()
         Dim context As New HostContext("KineticsEst", {"A", "B"})
         WithDialog(context,
-            Sub(dialog, grid)
-                Dim shown = Ui.Answering(Sub() Ui.EditCell(grid, 0, "Coefficient", "-1"), "OK")
+            Async Function(dialog, grid)
+                Dim shown = Await Ui.Answering(Function() Ui.EditCell(grid, 0, "Coefficient", "-1"), "OK")
                 Assert.Equal({"Warning: Exponent should be non-zero for reactants"}, shown)
                 Assert.Equal(-1.0, context.pow(1).coef("A", 1).value)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
@@ -72,14 +72,14 @@ Public Class PowerLawTests
         context.pow(2).coef("A", 1).value = -1
         context.pow(2).coef("B", 1).value = 1
         WithDialog(context,
-            Sub(dialog, grid)
+            Async Function(dialog, grid)
                 Assert.True(dialog.cboprid.Visible)
                 Assert.Equal({"1", "2"}, dialog.cboprid.Items.Cast(Of String)())
                 dialog.cboprid.SelectedIndex = 1
                 Assert.Equal(" 1:    A --> B", dialog.cbopreaction.Items(0))
                 dialog.cbopreacph.SelectedItem = "Vapor"
                 Assert.Equal("V", context.pow(2).rphase(1).value)
-            End Sub)
+            End Function)
     End Sub
 
 End Class

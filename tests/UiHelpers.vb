@@ -55,25 +55,39 @@ Public Module Ui
     ''' text of each box shown.</summary>
     Public Function Answering(action As Action, ParamArray replies As String()) As List(Of String)
         Dim shown As New List(Of String)
-        Dim seen As New HashSet(Of Form)
-        Using timer As New System.Windows.Forms.Timer With {.Interval = 30}
-            AddHandler timer.Tick,
-                Sub()
-                    For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f)).ToList()
-                        seen.Add(box)
-                        shown.Add(MessageOf(box))
-                        If shown.Count > replies.Length Then box.Close() : Continue For
-                        Dim reply = replies(shown.Count - 1)
-                        Dim controls = AllControls(box)
-                        Dim input = controls.OfType(Of TextBox)().FirstOrDefault()
-                        If input IsNot Nothing Then input.Text = reply : reply = "OK"
-                        controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = reply).PerformClick()
-                    Next
-                End Sub
-            timer.Start()
+        Using AnswerBoxes(shown, replies)
             action()
         End Using
         Return shown
+    End Function
+
+    ''' <summary>Answering, for an action that runs under the message loop.</summary>
+    Public Async Function Answering(action As Func(Of Task), ParamArray replies As String()) As Task(Of List(Of String))
+        Dim shown As New List(Of String)
+        Using AnswerBoxes(shown, replies)
+            Await action()
+        End Using
+        Return shown
+    End Function
+
+    Private Function AnswerBoxes(shown As List(Of String), replies As String()) As IDisposable
+        Dim seen As New HashSet(Of Form)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 30}
+        AddHandler timer.Tick,
+            Sub()
+                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f)).ToList()
+                    seen.Add(box)
+                    shown.Add(MessageOf(box))
+                    If shown.Count > replies.Length Then box.Close() : Continue For
+                    Dim reply = replies(shown.Count - 1)
+                    Dim controls = AllControls(box)
+                    Dim input = controls.OfType(Of TextBox)().FirstOrDefault()
+                    If input IsNot Nothing Then input.Text = reply : reply = "OK"
+                    controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = reply).PerformClick()
+                Next
+            End Sub
+        timer.Start()
+        Return timer
     End Function
 
     ''' <summary>The text a message box or input box shows.</summary>
@@ -111,16 +125,20 @@ Public Module Ui
         Pump(50)
     End Sub
 
-    ''' <summary>Edits a grid cell as a person does: opens its editor as a double-click does,
-    ''' types the text and ends with the key (Return keeps the edit, Escape drops it).</summary>
-    Public Sub EditCell(grid As UltraGrid, row As Integer, column As Object, text As String, Optional key As Keys = Keys.Return)
+    ''' <summary>Edits a grid cell as a person does, under the message loop: opens its editor as
+    ''' a double-click does, types the text and ends with the key (Return keeps the edit, Tab
+    ''' keeps it and moves on, Escape drops it; Keys.None leaves the editor open).</summary>
+    Public Async Function EditCell(grid As UltraGrid, row As Integer, column As Object, text As String, Optional key As Keys = Keys.Return) As Task
         grid.Focus()
         grid.ActiveCell = grid.Rows(row).Cells(column)
         DynamicsShared.VBUtils_class.EnterGridEditMode(grid)
         Dim editor = CType(grid.Controls(0), DataGridView).EditingControl
         editor.Text = text
-        Press(editor, key)
-    End Sub
+        If key = Keys.None Then Return
+        editor.Focus()
+        DynamicsShared.VBUtils_class.PressKey(CByte(key))
+        Await Wait(250)
+    End Function
 
     ''' <summary>Types text into a box and leaves it, as a person moving on to the next field.</summary>
     Public Sub Enter(box As Control, text As String, nextControl As Control)
@@ -160,17 +178,30 @@ Public Module Ui
         Return IO.File.ReadAllText(file)
     End Function
 
-    ''' <summary>On the UI thread: makes the dialog, shows it, runs body on it and closes it.</summary>
-    Public Sub WithDialog(Of T As Form)(makeDialog As Func(Of T), body As Action(Of T))
+    ''' <summary>Lets the message loop that runs the dialog go on for a while.</summary>
+    Public Function Wait(Optional milliseconds As Integer = 100) As Task
+        Return Task.Delay(milliseconds)
+    End Function
+
+    ''' <summary>On the UI thread, as the program runs a dialog: makes it, runs it under the
+    ''' message loop (Application.Run, which pre-processes keys as DoEvents does not), runs
+    ''' body on it once it is shown, and closes it.</summary>
+    Public Sub WithDialog(Of T As Form)(makeDialog As Func(Of T), body As Func(Of T, Task))
         Run(Sub()
                 Dim dialog = makeDialog()
-                Try
-                    dialog.Show()
-                    Pump()
-                    body(dialog)
-                Finally
-                    dialog.Close()
-                End Try
+                Dim failure As Exception = Nothing
+                AddHandler dialog.Shown, Async Sub()
+                                             Try
+                                                 Await Wait()
+                                                 Await body(dialog)
+                                             Catch ex As Exception
+                                                 failure = ex
+                                             Finally
+                                                 dialog.Close()
+                                             End Try
+                                         End Sub
+                Application.Run(dialog)
+                If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
             End Sub)
     End Sub
 End Module

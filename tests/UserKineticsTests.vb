@@ -5,7 +5,7 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>The user-kinetics dialog, opened on the stand-in host as the host opens it.</summary>
 Public Class UserKineticsTests
 
-    Private Shared Sub WithDialog(context As HostContext, body As Action(Of Kinetics_User))
+    Private Shared Sub WithDialog(context As HostContext, body As Func(Of Kinetics_User, Task))
         Ui.WithDialog(Function() New Kinetics_User With {.ControlContext = context}, body)
     End Sub
 
@@ -14,9 +14,9 @@ Public Class UserKineticsTests
         Dim context As New HostContext("KineticsEst", {"A", "B"})
         Dim reactions = context.usr(1)
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 dialog.usrtab.SelectedIndex = 0
-                Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid_1"), 0, 1, "-1")
+                Await Ui.EditCell(Ui.Find(Of UltraGrid)(dialog, "UltraGrid_1"), 0, 1, "-1")
                 Assert.Equal(-1.0, reactions.coef("A", 1).value)
                 Assert.Equal(" 1:    A --> ", dialog.cbopreaction.Items(0))
                 dialog.txtAPRID.Text = "RX1"
@@ -34,15 +34,15 @@ Public Class UserKineticsTests
                 Assert.Equal({"1", "2"}, Ui.Column(reactionParameters, "Parameter"))
                 Assert.Equal({"1", "2", "3", "4", "5", "6"}, Ui.Column(blockParameters, "Parameter"))
 
-                Ui.EditCell(reactionParameters, 0, "Integer", "7")
-                Ui.EditCell(reactionParameters, 1, "Real", "2.5")
-                Ui.EditCell(blockParameters, 4, "Integer", "8")
-                Ui.EditCell(blockParameters, 5, "Real", "1.25")
+                Await Ui.EditCell(reactionParameters, 0, "Integer", "7", Keys.Tab)
+                Await Ui.EditCell(reactionParameters, 1, "Real", "2.5")
+                Await Ui.EditCell(blockParameters, 4, "Integer", "8")
+                Await Ui.EditCell(blockParameters, 5, "Real", "1.25")
                 Assert.Equal(7.0, reactions.drint(1).value)
                 Assert.Equal(2.5, reactions.drreal(2).value)
                 Assert.Equal(8.0, reactions.dblkint(5).value)
                 Assert.Equal(1.25, reactions.dblkreal(6).value)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
@@ -52,31 +52,31 @@ Public Class UserKineticsTests
         reactions.NRel.value = 1
         reactions.drreal(1).value = 3
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 dialog.usrtab.SelectedIndex = 0
                 Dim stoichiometry = Ui.Find(Of UltraGrid)(dialog, "UltraGrid_1")
-                Ui.EditCell(stoichiometry, 1, 1, "5", Keys.Escape)
+                Await Ui.EditCell(stoichiometry, 1, 1, "5", Keys.Escape)
                 Assert.Equal(0.0, reactions.coef("B", 1).value)
                 Assert.Equal("0.0", stoichiometry.Rows(1).Cells(1).Value)
                 dialog.usrtab.SelectedIndex = 1
                 Dim reactionParameters = Ui.Find(Of UltraGrid)(dialog, "UltraGrid_2")
-                Ui.EditCell(reactionParameters, 0, "Real", "9", Keys.Escape)
+                Await Ui.EditCell(reactionParameters, 0, "Real", "9", Keys.Escape)
                 Assert.Equal(3.0, reactions.drreal(1).value)
                 Assert.Equal("3.0", reactionParameters.Rows(0).Cells("Real").Value)
-            End Sub)
+            End Function)
     End Sub
 
     <Fact>
     Public Sub ACountThatIsNotAWholeNumberIsRefused()
         Dim context As New HostContext("KineticsEst", {"A", "B"})
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 dialog.usrtab.SelectedIndex = 1
                 Dim shown = Ui.Answering(Sub() Ui.Enter(dialog.txtRPNP, "2.5", dialog.txtRPNInt), "OK")
                 Assert.Equal({"The value you have entered is not an integer"}, shown)
                 Assert.Equal("0", dialog.txtRPNP.Text)
                 Assert.Equal(0.0, context.usr(1).NRel.value)
-            End Sub)
+            End Function)
     End Sub
 
 End Class

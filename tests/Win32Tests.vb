@@ -29,22 +29,19 @@ Public Class Win32Tests
     <Fact>
     Public Sub ADigitTypedOnACoefficientCellEndsInTheHostVariable()
         Dim context As New HostContext("KineticsEst", {"A", "B"})
-        Ui.Run(Sub()
-                   Dim dialog As New Kinetics_PowerLaw With {.ControlContext = context}
-                   dialog.Show()
-                   Ui.Pump()
-                   Dim grid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")
-                   grid.Focus()
-                   grid.ActiveCell = grid.Rows(1).Cells("Coefficient")
-                   ' The person's own key presses, sent to the X server as the keyboard sends them.
-                   VBUtils_class.PressKey(CByte(Keys.D5))
-                   Ui.Pump(300)
-                   Assert.True(grid.ActiveCell.IsInEditMode)
-                   VBUtils_class.PressKey(CByte(Keys.Return))
-                   Ui.Pump(300)
-                   dialog.Close()
-               End Sub)
-        Assert.Equal(5.0, context.pow(1).coef("B", 1).value)
+        Ui.WithDialog(Function() New Kinetics_PowerLaw With {.ControlContext = context},
+                      Async Function(dialog)
+                          Dim grid = Ui.Find(Of UltraGrid)(dialog, "UltraGrid1")
+                          grid.Focus()
+                          grid.ActiveCell = grid.Rows(0).Cells("Coefficient")
+                          ' The person's own key presses, sent to the X server as the keyboard sends them.
+                          VBUtils_class.PressKey(CByte(Keys.D5))
+                          Await Ui.Wait(300)
+                          Assert.True(grid.ActiveCell.IsInEditMode)
+                          VBUtils_class.PressKey(CByte(Keys.Return))
+                          Await Ui.Wait(300)
+                      End Function)
+        Assert.Equal(5.0, context.pow(1).coef("A", 1).value)
     End Sub
 
     <Fact>

@@ -201,15 +201,19 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return GridColumn.Width
             End Get
             Set(value As Integer)
-                GridColumn.Width = value
+                ' Filling the grid's width, the widths are shared out in proportion (at layout).
                 GridColumn.FillWeight = Math.Max(1, value)
+                If GridColumn.InheritedAutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Then GridColumn.DataGridView.PerformLayout() Else GridColumn.Width = value
             End Set
         End Property
 
+        ''' <summary>The width that fits the texts of the column's cells (every row: the grids are
+        ''' small) and, when asked, of its header.</summary>
         Public Function CalculateAutoResizeWidth(type As PerformAutoSizeType, includeHeader As Boolean) As Integer
-            Dim mode = If(type = PerformAutoSizeType.VisibleRows, DataGridViewAutoSizeColumnMode.DisplayedCells, DataGridViewAutoSizeColumnMode.AllCells)
-            If Not includeHeader Then mode = If(type = PerformAutoSizeType.VisibleRows, DataGridViewAutoSizeColumnMode.DisplayedCellsExceptHeader, DataGridViewAutoSizeColumnMode.AllCellsExceptHeader)
-            Return GridColumn.GetPreferredWidth(mode, True)
+            Dim view = GridColumn.DataGridView
+            Dim texts = view.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToString(r.Cells(Index).Value))
+            If includeHeader Then texts = texts.Concat({GridColumn.HeaderText})
+            Return texts.Max(Function(t) TextRenderer.MeasureText(t, view.Font).Width) + 8
         End Function
     End Class
 
@@ -377,6 +381,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend ReadOnly View As New GridView(Me)
         Private source As UltraDataSource
         Private exitingEditMode As Boolean
+        Private exitedCell As UltraGridCell
         Public ReadOnly Property DisplayLayout As New UltraGridLayout
         Public ReadOnly Property Rows As RowsCollection
         Public ReadOnly Property Selected As SelectedInfo
@@ -445,10 +450,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 View.AllowUserToOrderColumns = .Override.AllowColMoving <> AllowColMoving.NotAllowed
                 If .Override.HeaderClickAction = HeaderClickAction.Select Then View.SelectionMode = DataGridViewSelectionMode.ColumnHeaderSelect
             End With
+            View.PerformLayout()
         End Sub
 
+        ''' <summary>The current cell; while AfterExitEditMode runs, the cell whose edit ended.</summary>
         Public Property ActiveCell As UltraGridCell
             Get
+                If exitedCell IsNot Nothing Then Return exitedCell
                 Dim current = View.CurrentCell
                 If current Is Nothing Then Return Nothing
                 Return Rows(current.RowIndex).Cells(current.ColumnIndex)
@@ -491,13 +499,22 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
-        ''' <summary>An ended edit goes into the data source; an edit ended by the user, not by
-        ''' PerformAction, raises AfterExitEditMode once the DataGridView is done with it.</summary>
+        ''' <summary>An ended edit goes into the data source; an edit ended by the user (Tab, a
+        ''' click elsewhere), not by PerformAction, raises AfterExitEditMode once the DataGridView
+        ''' is done with it, with ActiveCell still the edited cell.</summary>
         Private Sub View_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs)
             If source Is Nothing OrElse e.RowIndex >= source.Rows.Count Then Return
             source.Rows.SetValue(e.RowIndex, e.ColumnIndex, View.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             If Not exitingEditMode AndAlso IsHandleCreated Then
-                BeginInvoke(New Action(Sub() RaiseEvent AfterExitEditMode(Me, EventArgs.Empty)))
+                Dim edited = Rows(e.RowIndex).Cells(e.ColumnIndex)
+                BeginInvoke(New Action(Sub()
+                                           exitedCell = edited
+                                           Try
+                                               RaiseEvent AfterExitEditMode(Me, EventArgs.Empty)
+                                           Finally
+                                               exitedCell = Nothing
+                                           End Try
+                                       End Sub))
             End If
         End Sub
 
@@ -530,7 +547,8 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     ''' <summary>The DataGridView inside the grid; its keys, and those of its cell editor, go to
-    ''' the grid's KeyDown first.</summary>
+    ''' the grid's KeyDown first. While a cell is edited, Return and Escape are raised here,
+    ''' before the DataGridView takes them to commit and move; the editor raises the rest.</summary>
     Friend Class GridView
         Inherits DataGridView
         Private ReadOnly owner As UltraGrid
@@ -540,7 +558,10 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-            If Not IsCurrentCellInEditMode AndAlso owner.RaiseKeyDown(New KeyEventArgs(keyData)) Then Return True
+            Dim editing = IsCurrentCellInEditMode
+            If editing AndAlso keyData <> Keys.Return AndAlso keyData <> Keys.Escape Then Return MyBase.ProcessCmdKey(msg, keyData)
+            ' A key that opened the editor is the handler's to replay; it is not typed again.
+            If owner.RaiseKeyDown(New KeyEventArgs(keyData)) OrElse Not editing AndAlso IsCurrentCellInEditMode Then Return True
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
 

@@ -79,4 +79,15 @@ Public Class UserKineticsTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AWorkSpaceCountOfThousandsIsTaken()
+        Dim context As New HostContext("KineticsEst", {"A"})
+        WithDialog(context,
+            Sub(dialog)
+                dialog.usrtab.SelectedIndex = 1
+                Ui.Enter(dialog.txtBNRW, "2000", dialog.txtBNUV)
+                Assert.Equal(2000.0, context.usr(1).RELWORK.value)
+            End Sub)
+    End Sub
+
 End Class

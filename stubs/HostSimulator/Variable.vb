@@ -30,9 +30,9 @@ Public Class Variable
         Return New Variable(name, False, units, If(units Is Temperature, 0.0, -1.0E+20), 1.0E+20, Nothing) With {._number = initial}
     End Function
 
-    ''' <summary>A count with limits 0 .. 1000.</summary>
+    ''' <summary>A count: lower limit 0, no upper limit.</summary>
     Friend Shared Function Count(name As String, initial As Double) As Variable
-        Return New Variable(name, False, Nothing, 0.0, 1000.0, Nothing) With {._number = initial}
+        Return New Variable(name, False, Nothing, 0.0, Double.PositiveInfinity, Nothing) With {._number = initial}
     End Function
 
     ''' <summary>A text value, optionally with a list of valid values.</summary>

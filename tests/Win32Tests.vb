@@ -48,20 +48,22 @@ Public Class Win32Tests
     End Sub
 
     <Fact>
-    Public Sub FitOCXWinResizesTheWindowItFinds()
+    Public Sub FitOCXWinFitsTheFormThreeParentsUpAndReposWindowMovesIt()
         Ui.Run(Sub()
-                   Using window As New Form With {.ClientSize = New Drawing.Size(500, 400)}
-                       Dim control As New UserControlBase
-                       window.Controls.Add(control)
+                   Using window As New Form
+                       Dim tabs As New TabControl, page As New TabPage, control As New UserControlBase
+                       page.Controls.Add(control)
+                       tabs.TabPages.Add(page)
+                       window.Controls.Add(tabs)
                        window.Show()
                        Ui.Pump()
                        Dim utils As New VBUtils_class
-                       Dim found = utils.GetOCXWhWnd(control.Handle.ToInt32())
-                       Assert.NotEqual(0, found)
                        Assert.True(utils.FitOCXWin(control.Handle.ToInt32(), 300, 200))
                        Ui.Pump(300)
-                       Dim picture = PrintHelper.CreateImage(found)
-                       Assert.Equal(New Drawing.Size(2 * 1 + 2 * 4 + 300, 2 * 1 + 2 * 4 + 23 + 200), picture.Size)
+                       Assert.Equal(New Drawing.Size(310, 233), window.Size)
+                       Assert.True(utils.ReposWindow(window.Handle.ToInt32(), 50, 60, 400, 300))
+                       Ui.Pump(300)
+                       Assert.Equal(New Drawing.Rectangle(50, 60, 400, 300), window.Bounds)
                    End Using
                End Sub)
     End Sub
@@ -91,7 +93,6 @@ Public Class Win32Tests
                        window.Show()
                        Ui.Pump(300)
                        Dim picture = CType(PrintHelper.CreateImage(window.Handle.ToInt32()), Drawing.Bitmap)
-                       Assert.Equal(window.Size, picture.Size)
                        Dim colours As New HashSet(Of Integer)
                        For x = 0 To picture.Width - 1
                            For y = 0 To picture.Height - 1
@@ -100,6 +101,7 @@ Public Class Win32Tests
                        Next
                        Assert.Contains(Drawing.Color.White.ToArgb(), colours)
                        Assert.Contains(Drawing.Color.Red.ToArgb(), colours)
+                       Assert.DoesNotContain(Drawing.Color.Black.ToArgb(), colours)
                    End Using
                End Sub)
     End Sub

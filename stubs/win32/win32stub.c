@@ -6,8 +6,11 @@
  * DynamicsShared.dll.config (beside DynamicsShared.dll) maps the DLL names here.
  *
  * Handles: under Mono's X11 driver a Control.Handle is an X window id, so hWnd
- * arguments are X window ids. A "DC" is whatever System.Drawing under Mono uses
- * as one: libgdiplus's GpGraphics pointer (Graphics.GetHdc/FromHdc).
+ * arguments are X window ids: each the client window inside the control's outer
+ * X window, which is the window on screen (for a form: without the decorations a
+ * window manager adds, which Mono counts in Form.Bounds). A "DC" is whatever
+ * System.Drawing under Mono uses as one: libgdiplus's GpGraphics pointer
+ * (Graphics.GetHdc/FromHdc).
  */
 #define _GNU_SOURCE
 #include <stdint.h>
@@ -88,42 +91,72 @@ EXPORT int32_t GetSystemMetrics(int32_t nIndex)
     }
 }
 
-EXPORT int32_t GetParent(int32_t hWnd)
+/* The X parent of w; 0 when that is the root, or on an X error. */
+static Window x_parent(Window w)
 {
     Window root = 0, parent = 0, *children = NULL;
     unsigned int n = 0;
     Status ok;
-    if (!display() || !hWnd) return 0;
     trap_begin();
-    ok = XQueryTree(dpy, (Window)(uint32_t)hWnd, &root, &parent, &children, &n);
+    ok = XQueryTree(dpy, w, &root, &parent, &children, &n);
     if (trap_end() || !ok) return 0;
     if (children) XFree(children);
-    return parent == root ? 0 : (int32_t)parent;
+    return parent == root ? 0 : parent;
+}
+
+/* The outer window of a handle (see the top of this file). */
+static Window outer_window(Window w)
+{
+    Window p = x_parent(w);
+    return p ? p : w;
+}
+
+/* The parent control's handle: the parent of the handle's outer window. */
+EXPORT int32_t GetParent(int32_t hWnd)
+{
+    Window outer;
+    if (!display() || !hWnd) return 0;
+    outer = x_parent((Window)(uint32_t)hWnd);
+    return outer ? (int32_t)x_parent(outer) : 0;
 }
 
 #define SWP_NOSIZE 0x1
 #define SWP_NOMOVE 0x2
 
+/* Moves and sizes the outer window; Mono's driver sees its ConfigureNotify and
+ * updates the bounds. A form's client window spans its bounds, the outer window
+ * lacks the decorations, so their difference comes off the size asked for. */
 EXPORT int32_t SetWindowPos(int32_t hWnd, int32_t hWndInsertAfter, int32_t X, int32_t Y,
                             int32_t cx, int32_t cy, int32_t wFlags)
 {
-    Window w = (Window)(uint32_t)hWnd;
-    unsigned int width = cx > 0 ? (unsigned)cx : 1, height = cy > 0 ? (unsigned)cy : 1;
+    Window w = (Window)(uint32_t)hWnd, outer;
+    XWindowAttributes in, out;
+    int dx, dy;
+    unsigned int width, height;
     (void)hWndInsertAfter;                   /* z-order is not changed */
     if (!display() || !hWnd) return 0;
+    outer = outer_window(w);
     trap_begin();
+    if (!XGetWindowAttributes(dpy, w, &in) || !XGetWindowAttributes(dpy, outer, &out)) {
+        trap_end();
+        return 0;
+    }
+    dx = in.width > out.width ? in.width - out.width : 0;
+    dy = in.height > out.height ? in.height - out.height : 0;
+    width = cx - dx > 0 ? (unsigned)(cx - dx) : 1;
+    height = cy - dy > 0 ? (unsigned)(cy - dy) : 1;
     if (!(wFlags & SWP_NOMOVE) && !(wFlags & SWP_NOSIZE))
-        XMoveResizeWindow(dpy, w, X, Y, width, height);
+        XMoveResizeWindow(dpy, outer, X, Y, width, height);
     else if (!(wFlags & SWP_NOSIZE))
-        XResizeWindow(dpy, w, width, height);
+        XResizeWindow(dpy, outer, width, height);
     else if (!(wFlags & SWP_NOMOVE))
-        XMoveWindow(dpy, w, X, Y);
+        XMoveWindow(dpy, outer, X, Y);
     return trap_end() ? 0 : 1;
 }
 
 typedef struct { int32_t left, top, right, bottom; } RECT;
 
-/* Outer rectangle of the window (border included) in root coordinates. */
+/* Rectangle of the window (border included) in root coordinates. */
 static int window_rect(Window w, RECT *r)
 {
     XWindowAttributes a;
@@ -145,7 +178,7 @@ static int window_rect(Window w, RECT *r)
 EXPORT int32_t GetWindowRect(int32_t hWnd, RECT *lpRect)
 {
     if (!display() || !hWnd || !lpRect) return 0;
-    return window_rect((Window)(uint32_t)hWnd, lpRect);
+    return window_rect(outer_window((Window)(uint32_t)hWnd), lpRect);
 }
 
 /* keybd_event: the key goes to the X focus window through XTest. */
@@ -271,7 +304,7 @@ EXPORT int32_t GetWindowDC(int32_t hWnd)
     size_t len;
     int i, pick = 0, ok;
     if (!display()) return 0;
-    w = hWnd ? (Window)(uint32_t)hWnd : DefaultRootWindow(dpy);
+    w = hWnd ? outer_window((Window)(uint32_t)hWnd) : DefaultRootWindow(dpy);
     trap_begin();
     ok = XGetWindowAttributes(dpy, w, &a);
     if (trap_end() || !ok) return 0;

@@ -272,8 +272,16 @@ EXPORT void keybd_event(uint8_t bVk, uint8_t bScan, int32_t dwFlags, int32_t dwE
  * reads it as a GpGraphics* (X11 drawable graphics -> new graphics on that
  * drawable). GetWindowDC therefore returns a GpGraphics for the window; since the
  * declare returns a 32-bit Integer, that object is copied into memory mapped
- * below 2 GB (MAP_32BIT) so the pointer survives the Integer round trip.
+ * below 2 GB so the pointer survives the Integer round trip: MAP_32BIT on x86-64;
+ * elsewhere (e.g. aarch64, which has no MAP_32BIT) each slot asks for its own
+ * address from 1 GB up, and a mapping the kernel put elsewhere is given up.
  */
+#ifdef MAP_32BIT
+#define LOW_ADDRESS(slot) NULL
+#else
+#define MAP_32BIT 0
+#define LOW_ADDRESS(slot) ((void *)(0x40000000UL + (unsigned long)(slot) * 0x100000UL))
+#endif
 typedef void GpGraphics;
 typedef void GpImage;
 extern int GdipCreateFromXDrawable_linux(Drawable d, Display *dp, GpGraphics **g);
@@ -319,7 +327,8 @@ EXPORT int32_t GetWindowDC(int32_t hWnd)
         dcslot[pick].copy = NULL;
     }
     if (!dcslot[pick].copy) {
-        void *p = mmap(NULL, len, PROT_READ | PROT_WRITE, MAP_PRIVATE | MAP_ANONYMOUS | MAP_32BIT, -1, 0);
+        void *p = mmap(LOW_ADDRESS(pick), len, PROT_READ | PROT_WRITE, MAP_PRIVATE | MAP_ANONYMOUS | MAP_32BIT, -1, 0);
+        if (p != MAP_FAILED && (uintptr_t)p + len > 0x80000000u) { munmap(p, len); p = MAP_FAILED; }
         if (p == MAP_FAILED) { GdipDeleteGraphics(g); return 0; }
         dcslot[pick].copy = p;
         dcslot[pick].len = len;

@@ -306,7 +306,8 @@ QueryValueExError:
                 helpdirfile = helpdirfile + "\ACMLibRef.hlp"
             End If
         End If
-        Call HtmlHelp(0&, helpdirfile, HH_HELP_CONTEXT, Help_ID)
+        ' & "" passes "" when no version was found (helpdirfile is Nothing): it opens nothing.
+        Call HtmlHelp(0&, helpdirfile & "", HH_HELP_CONTEXT, Help_ID)
     End Sub
 
     Public Shared Function FormatAsString(value As Object, strFormat As String) As String

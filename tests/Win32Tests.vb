@@ -86,6 +86,16 @@ Public Class Win32Tests
     End Sub
 
     <Fact>
+    Public Sub CallNewHelpWithoutAVersionInTheRegistryOpensNothing()
+        Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", "/nonexistent")
+        Try
+            Assert.Equal("HtmlHelp  15 42", Ui.StandardOutput(Sub() Call New VBUtils_class().callnewhelp(42)).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CreateImageTakesAPictureOfTheWindow()
         Ui.Run(Sub()
                    Using window As New Form With {.ClientSize = New Drawing.Size(200, 120), .BackColor = Drawing.Color.White}

@@ -83,11 +83,11 @@ Public Class UserKineticsTests
     Public Sub AWorkSpaceCountOfThousandsIsTaken()
         Dim context As New HostContext("KineticsEst", {"A"})
         WithDialog(context,
-            Sub(dialog)
+            Async Function(dialog)
                 dialog.usrtab.SelectedIndex = 1
                 Ui.Enter(dialog.txtBNRW, "2000", dialog.txtBNUV)
                 Assert.Equal(2000.0, context.usr(1).RELWORK.value)
-            End Sub)
+            End Function)
     End Sub
 
 End Class

@@ -312,7 +312,7 @@ Public Class Kinetics_PowerLaw
             ' reaction list is rebuilt for the new set.
             prid = cboprid.SelectedIndex + 1
             ReactObj = ControlContext.pow(prid, 1)
-            txtpreacno.Text = Str(ReactObj.NR.value)
+            txtpreacno.Value = ReactObj.NR.value
             cbopreaction_SelectedIndexChanged(cbopreaction, New System.EventArgs())
             reac_update()
         End If
@@ -424,7 +424,7 @@ Public Class Kinetics_PowerLaw
         Utils.InitCboUOM(cbopactenguom, ReactObj.Act_energy(Reacno))
         Utils.InitCboUOM(cboTrefuom, ReactObj.To(Reacno))
         Utils.InitCboUOM(cboHORuom, ReactObj.Qhr(Reacno))
-        txtpreacno.Text = ReactObj.NR.value                                    'IMPORTANT
+        txtpreacno.Value = ReactObj.NR.value                                   'IMPORTANT
         'UPDATE 3/10/04 - add FormatAsString method instead of formatting value directly
         txtpprexp.Text = Utils.FormatAsString(ReactObj.pre_exp(Reacno).value, Utils.numform)
         txtptexp.Text = Utils.FormatAsString(ReactObj.Temp_exp(Reacno).value, Utils.numform)

@@ -24,6 +24,7 @@ Public Class PowerLawTests
         WithDialog(context,
             Sub(dialog, grid)
                 Assert.Equal({" 1:     2.A --> B", " 2:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
+                dialog.cbopreaction.SelectedIndex = 0
                 Assert.Equal({"-2.0", "1.0", "0.0"}, Ui.Column(grid, "Coefficient"))
 
                 dialog.cbopreaction.SelectedIndex = 1
@@ -69,16 +70,21 @@ Public Class PowerLawTests
     <Fact>
     Public Sub SwitchesBetweenReactionIdSets()
         Dim context As New HostContext("Reactor", {"A", "B"}, 2)
-        context.pow(2).coef("A", 1).value = -1
-        context.pow(2).coef("B", 1).value = 1
+        context.pow(2).NR.value = 2
+        context.pow(2).coef("A", 2).value = -1
+        context.pow(2).coef("B", 2).value = 1
         WithDialog(context,
             Sub(dialog, grid)
                 Assert.True(dialog.cboprid.Visible)
                 Assert.Equal({"1", "2"}, dialog.cboprid.Items.Cast(Of String)())
                 dialog.cboprid.SelectedIndex = 1
-                Assert.Equal(" 1:    A --> B", dialog.cbopreaction.Items(0))
+                Assert.Equal({" 1:    <Undefined>", " 2:    A --> B"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(1, dialog.cbopreaction.SelectedIndex)
                 dialog.cbopreacph.SelectedItem = "Vapor"
-                Assert.Equal("V", context.pow(2).rphase(1).value)
+                Assert.Equal("V", context.pow(2).rphase(2).value)
+                dialog.cboprid.SelectedIndex = 0
+                Assert.Equal({" 1:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(0, dialog.cbopreaction.SelectedIndex)
             End Sub)
     End Sub
 

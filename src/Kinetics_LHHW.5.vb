@@ -9,7 +9,7 @@ Partial Public Class Kinetics_LHHW
             ' set 1.
             prid = CShort(cboprid.SelectedIndex + 1)
             ReactObj = ControlContext.LHW(prid, 1)
-            txtpreacno.Text = Str(ReactObj.NR.value)
+            txtpreacno.Value = ReactObj.NR.value
             ' The reaction handler is called directly so the reaction fields refresh for the newly
             ' selected set.
             cbopreaction_SelectedIndexChanged(cbopreaction, New System.EventArgs())

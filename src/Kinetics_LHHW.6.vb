@@ -59,8 +59,7 @@ Partial Class Kinetics_LHHW
         Utils.InitCboUOM(cbopactenguom, ReactObj.Act_energy(Reacno))
         Utils.InitCboUOM(cboTrefuom, ReactObj.To(Reacno))
         Utils.InitCboUOM(cboHORuom, ReactObj.Qhr(Reacno))
-        ' Str adds a leading space for non-negative numbers.
-        txtpreacno.Text = Str(Int(ReactObj.NR.value))
+        txtpreacno.Value = Int(ReactObj.NR.value)
         txtpprexp.Text = VBUtils_class.FormatAsString(ReactObj.pre_exp(Reacno).value, Utils.numform)
         txtptexp.Text = VBUtils_class.FormatAsString(ReactObj.Temp_exp(Reacno).value, Utils.numform)
         txtpacteng.Text = VBUtils_class.FormatAsString(ReactObj.Act_energy(Reacno).value(cbopactenguom.Text), Utils.numform)
@@ -102,7 +101,7 @@ Partial Class Kinetics_LHHW
 
         build_AdExp()
 
-        txtAdTermNo.Text = Str(Int(ReactObj.NTerm.value))
+        txtAdTermNo.Value = Int(ReactObj.NTerm.value)
         ' The adsorption constants below are indexed by the current AdTerm.
         cboAdTerm_update()
         txtAdPower.Text = VBUtils_class.FormatAsString(ReactObj.ads_pow(Reacno).value, Utils.numform)

@@ -78,4 +78,35 @@ Public Class LhhwTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheFirstUpArrowPressRaisesTheReactionCount()
+        Dim context As New HostContext("KineticsEst", {"A", "B"})
+        WithDialog(context,
+            Sub(dialog)
+                Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").UpButton()
+                Ui.Pump()
+                Assert.Equal(2.0, context.LHW(1).NR.value)
+                Assert.Equal(2, dialog.cbopreaction.Items.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesBetweenReactionIdSets()
+        Dim context As New HostContext("Reactor", {"A", "B"}, 2)
+        context.LHW(2).coef("A", 2).value = -1
+        context.LHW(2).coef("B", 2).value = 1
+        WithDialog(context,
+            Sub(dialog)
+                dialog.cboprid.SelectedIndex = 1
+                Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").Value = 2
+                Ui.Pump()
+                Assert.Empty(Ui.Answering(Sub() dialog.cboprid.SelectedIndex = 0))
+                Assert.Equal({" 1:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(0, dialog.cbopreaction.SelectedIndex)
+                dialog.cboprid.SelectedIndex = 1
+                Assert.Equal({" 1:    <Undefined>", " 2:    A --> B"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(1, dialog.cbopreaction.SelectedIndex)
+            End Sub)
+    End Sub
+
 End Class

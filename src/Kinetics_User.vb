@@ -240,7 +240,7 @@ Public Class Kinetics_User
             ' ReactObj must be replaced before the refresh calls below, because both read it. The
             ' second index is always 1 here.
             ReactObj = ControlContext.usr(prid, 1)
-            txtpreacno.Text = Str(ReactObj.NR.value)
+            txtpreacno.Value = ReactObj.NR.value
             Call cbopreaction_SelectedIndexChanged(cbopreaction, New System.EventArgs())
             Call reac_update()
         End If
@@ -302,7 +302,7 @@ Public Class Kinetics_User
             ' In single-ID mode the combo is hidden and only holds "N/A".
             Call Utils.SetCboText(cboprid, "N/A")
         End If
-        txtpreacno.Text = CStr(ReactObj.NR.value)
+        txtpreacno.Value = ReactObj.NR.value
         txtAPRID.Text = CStr(ReactObj.RXID.value)
         ' Display the parameter counts and work array sizes
         txtRPNInt.Text = CStr(ReactObj.NInt.value)

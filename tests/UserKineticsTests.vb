@@ -46,6 +46,24 @@ Public Class UserKineticsTests
     End Sub
 
     <Fact>
+    Public Sub SwitchesBetweenReactionIdSets()
+        Dim context As New HostContext("Reactor", {"A", "B"}, 2)
+        context.usr(2).coef("A", 2).value = -1
+        WithDialog(context,
+            Sub(dialog)
+                dialog.cboprid.SelectedIndex = 1
+                Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").Value = 2
+                Ui.Pump()
+                dialog.cboprid.SelectedIndex = 0
+                Assert.Equal({" 1:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(0, dialog.cbopreaction.SelectedIndex)
+                dialog.cboprid.SelectedIndex = 1
+                Assert.Equal({" 1:    <Undefined>", " 2:    A --> "}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(1, dialog.cbopreaction.SelectedIndex)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EscapeDiscardsAGridEdit()
         Dim context As New HostContext("KineticsEst", {"A", "B"})
         Dim reactions = context.usr(1)

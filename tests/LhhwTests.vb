@@ -94,4 +94,35 @@ Public Class LhhwTests
             End Function)
     End Sub
 
+    <Fact>
+    Public Sub TheFirstUpArrowPressRaisesTheReactionCount()
+        Dim context As New HostContext("KineticsEst", {"A", "B"})
+        WithDialog(context,
+            Async Function(dialog)
+                Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").UpButton()
+                Await Ui.Wait()
+                Assert.Equal(2.0, context.LHW(1).NR.value)
+                Assert.Equal(2, dialog.cbopreaction.Items.Count)
+            End Function)
+    End Sub
+
+    <Fact>
+    Public Sub SwitchesBetweenReactionIdSets()
+        Dim context As New HostContext("Reactor", {"A", "B"}, 2)
+        context.LHW(2).coef("A", 2).value = -1
+        context.LHW(2).coef("B", 2).value = 1
+        WithDialog(context,
+            Async Function(dialog)
+                dialog.cboprid.SelectedIndex = 1
+                Ui.Find(Of NumericUpDown)(dialog, "txtpreacno").Value = 2
+                Await Ui.Wait()
+                Assert.Empty(Ui.Answering(Sub() dialog.cboprid.SelectedIndex = 0))
+                Assert.Equal({" 1:    <Undefined>"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(0, dialog.cbopreaction.SelectedIndex)
+                dialog.cboprid.SelectedIndex = 1
+                Assert.Equal({" 1:    <Undefined>", " 2:    A --> B"}, dialog.cbopreaction.Items.Cast(Of String)())
+                Assert.Equal(1, dialog.cbopreaction.SelectedIndex)
+            End Function)
+    End Sub
+
 End Class

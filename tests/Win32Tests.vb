@@ -77,15 +77,8 @@ Public Class Win32Tests
             ' A version older than the supported one reads the supported version's folder.
             IO.File.WriteAllText(registry, IO.File.ReadAllText(registry).Replace("@=sz:22.0", "@=sz:19.5"))
             Assert.Equal("HtmlHelp D:\Old\Help\ACMLibRef.hlp 15 42", Ui.StandardOutput(Sub() Call New VBUtils_class().callnewhelp(42)).Trim())
-        Finally
-            Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", Nothing)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub CallNewHelpWithoutAVersionInTheRegistryOpensNothing()
-        Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", "/nonexistent")
-        Try
+            ' With no version at all, HtmlHelp is asked for no file and opens nothing.
+            Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", "/nonexistent")
             Assert.Equal("HtmlHelp  15 42", Ui.StandardOutput(Sub() Call New VBUtils_class().callnewhelp(42)).Trim())
         Finally
             Environment.SetEnvironmentVariable("WIN32STUB_REGISTRY", Nothing)

@@ -480,10 +480,14 @@ Namespace Infragistics.Win.UltraWinGrid
                     End Try
                     RaiseEvent AfterExitEditMode(Me, EventArgs.Empty)
                 Case UltraGridAction.Copy
-                    View.ClipboardCopyMode = If((DisplayLayout.Override.AllowMultiCellOperations And AllowMultiCellOperation.CopyWithHeaders) <> 0,
-                        DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText, DataGridViewClipboardCopyMode.EnableWithoutHeaderText)
+                    Dim withHeaders = (DisplayLayout.Override.AllowMultiCellOperations And AllowMultiCellOperation.CopyWithHeaders) <> 0
+                    View.ClipboardCopyMode = If(withHeaders, DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText, DataGridViewClipboardCopyMode.EnableWithoutHeaderText)
                     Dim content = View.GetClipboardContent()
-                    If content IsNot Nothing Then Clipboard.SetDataObject(content, True)
+                    ' With the header texts the DataGridView also puts its row-header column first on
+                    ' every line; the grid copies its cells alone.
+                    If content IsNot Nothing Then
+                        Clipboard.SetText(If(withHeaders, System.Text.RegularExpressions.Regex.Replace(content.GetText(), "(?m)^\t", ""), content.GetText()))
+                    End If
             End Select
         End Sub
 

@@ -485,9 +485,10 @@ Namespace Infragistics.Win.UltraWinGrid
                     Dim content = View.GetClipboardContent()
                     ' With the header texts the DataGridView also puts its row-header column first on
                     ' every line; the grid copies its cells alone.
-                    If content IsNot Nothing Then
-                        Clipboard.SetText(If(withHeaders, System.Text.RegularExpressions.Regex.Replace(content.GetText(), "(?m)^\t", ""), content.GetText()))
+                    If content IsNot Nothing AndAlso withHeaders Then
+                        content = New DataObject(DataFormats.UnicodeText, System.Text.RegularExpressions.Regex.Replace(content.GetText(), "(?m)^\t", ""))
                     End If
+                    If content IsNot Nothing Then Clipboard.SetDataObject(content, True)
             End Select
         End Sub
 

@@ -385,9 +385,10 @@ static int plausible_graphics(uintptr_t c)
     size_t chunk;
     if (c & 15) return 0;
     /* malloc may hand out a chunk one step (16 bytes) bigger than asked for,
-     * when the rest of a free chunk would be too small to keep */
+     * when the rest of a free chunk would be too small to keep; that may have
+     * happened to the graphics the size was learnt from, or to this one */
     chunk = ((size_t *)c)[-1] & ~(size_t)7;
-    if (chunk < gp_chunk || chunk > gp_chunk + 16) return 0;
+    if (chunk + 16 < gp_chunk || chunk > gp_chunk + 16) return 0;
     memcpy(&state, (char *)c + gp_state_off, 4);
     return state == gp_busy;
 }

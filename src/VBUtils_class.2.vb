@@ -25,7 +25,13 @@ Partial Public Class VBUtils_class
                         Var.value = Var.Lower
                     Case vbNo
                         Dim newdbl As Double
-                        newdbl = InputBox("Enter new limit:", "Enter new limit")
+                        ' A cancelled input box gives "", which, like other text that is not a
+                        ' number, leaves the value as it was.
+                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), newdbl) Then
+                            ADMsgBox("Input is invalid, giving up", vbExclamation)
+                            Grid.EditText = FormatAsString(Var.value(UOM), numform)
+                            Exit Sub
+                        End If
                         ' The new lower limit must not exceed the upper limit or the typed value.
                         ' Example: lower 10, typed 5; entering 4 is accepted, entering 6 is
                         ' refused.
@@ -55,7 +61,11 @@ Partial Public Class VBUtils_class
                         Var.value = Var.Upper
                     Case vbNo
                         Dim newdbl As Double
-                        newdbl = InputBox("Enter new limit:", "Enter new limit")
+                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), newdbl) Then
+                            ADMsgBox("Input is invalid, giving up", vbExclamation)
+                            Grid.EditText = FormatAsString(Var.value(UOM), numform)
+                            Exit Sub
+                        End If
                         ' This mirrors the lower-limit check: the new upper limit must be at least
                         ' the current lower limit and the typed value.
                         If newdbl < Var.Lower(UOM) Or newdbl < olddbl Then

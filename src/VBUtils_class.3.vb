@@ -161,7 +161,7 @@ Partial Public Class VBUtils_class
 				Select Case response
 					Case vbOK
 						Textbox.Value = Str(low)
-						Var.value = low
+						Var.value(UOM) = low
 						Exit Sub
 					Case vbCancel
 						Textbox.Value = FormatAsString(Var.value(UOM), numform)
@@ -174,7 +174,7 @@ Partial Public Class VBUtils_class
 				Select Case response
 					Case vbOK
 						Textbox.Value = FormatAsString(Str(high), numform)
-						Var.value = high
+						Var.value(UOM) = high
 						Exit Sub
 					Case vbCancel
 						'undo the change by changing it back to formatted old value

@@ -108,7 +108,42 @@ Public Class HelperTests
                                 Ui.Answering(Sub() Utils().Grid_CheckandSet(grid, 0, 1, k, k.Units, cancel), "OK"))
                    Assert.True(cancel)
                    Assert.Equal(12.0, k.value)
+
+                   ' No, to change the limit, then an input box left empty or given text.
+                   k.Lower = 10
+                   k.Upper = 20
+                   grid.EditText = "5"
+                   Assert.Equal("Input is invalid, giving up",
+                                Ui.Answering(Sub() Utils().Grid_CheckandSet(grid, 0, 1, k, k.Units, cancel), "No", "", "OK").Last())
+                   Assert.Equal("12.0", grid.EditText)
+                   grid.EditText = "30"
+                   Assert.Equal("Input is invalid, giving up",
+                                Ui.Answering(Sub() Utils().Grid_CheckandSet(grid, 0, 1, k, k.Units, cancel), "No", "abc", "OK").Last())
+                   Assert.Equal("12.0", grid.EditText)
+                   Assert.Equal(12.0, k.value)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NumboxCheckandSetLimSetsTheCallersLimitInTheUnitGiven()
+        Ui.WithDialog(Function() New Form,
+                      Async Function(window)
+                          Dim energy = New HostContext("KineticsEst", {"A"}).pow(1).Act_energy(1)
+                          Dim grid As New UltraGrid
+                          window.Controls.Add(grid)
+                          Dim data As New UltraDataSource
+                          data.Band.Columns.Add("Value", GetType(String))
+                          data.Rows.SetCount(1)
+                          grid.DataSource = data
+                          Await Ui.Wait()
+                          Dim cell = grid.Rows(0).Cells(0)
+                          cell.Value = "500"
+                          Ui.Answering(Sub() Utils().Numbox_CheckandSet_lim(cell, energy, "J/kmol", 1000, 5000, True), "OK")
+                          Assert.Equal(1.0, energy.value)
+                          cell.Value = "9000"
+                          Ui.Answering(Sub() Utils().Numbox_CheckandSet_lim(cell, energy, "J/kmol", 1000, 5000, True), "OK")
+                          Assert.Equal(5.0, energy.value)
+                      End Function)
     End Sub
 
     <Fact>

@@ -94,7 +94,7 @@ EventExitSub:
 		Dim comp As String
 		Dim sum As Object
 		
-		comp = UltraGrid1.Rows.Item(rowIndex).Cells("Component").Value.ToString
+		comp = UltraGrid2.Rows.Item(rowIndex).Cells("Component").Value.ToString
 		If gridEdit.Column.Key = "Exponent" Then
 			If DrTerm = 1 Then
 				sum = ReactObj.dr_exp1(comp, Reacno)

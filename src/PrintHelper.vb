@@ -9,6 +9,7 @@ Public Module PrintHelper
     Private Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Integer, ByRef lpRect As RECT) As Integer
     Private Declare Function BitBlt Lib "gdi32" (ByVal hDCDest As Integer, ByVal XDest As Integer, ByVal YDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hDCSrc As Integer, ByVal XSrc As Integer, ByVal YSrc As Integer, ByVal dwRop As Integer) As Integer
     Private Declare Function GetWindowDC Lib "user32" (ByVal hWnd As Integer) As Integer
+    Private Declare Function ReleaseDC Lib "user32" (ByVal hWnd As Integer, ByVal hDC As Integer) As Integer
     Private Structure RECT
         Public Left As Integer
         Public Top As Integer
@@ -23,8 +24,10 @@ Public Module PrintHelper
         Try
 
             ' The window is captured before the print dialog opens, so the dialog does not appear
-            ' in the image.
+            ' in the image. A failed capture has already been reported, and nothing is printed.
+            If Picture IsNot Nothing Then Picture.Dispose()
             Picture = CreateImage(hWnd)
+            If Picture Is Nothing Then Exit Sub
 
             Dim printDlg As New PrintDialog()
             printDlg.Document = printDoc
@@ -49,8 +52,7 @@ Public Module PrintHelper
 
     Private Sub printDoc_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
 
-        ' Zero sizes remain when the capture or Initialize failed, and in that case nothing is
-        ' drawn.
+        ' Zero sizes remain when Initialize failed, and in that case nothing is drawn.
         If Picture IsNot Nothing And PrnPicWidth > 0 And PrnPicHeight > 0 Then
             e.Graphics.DrawImage(Picture, 0, 0, PrnPicWidth, PrnPicHeight)
         End If
@@ -74,7 +76,8 @@ Public Module PrintHelper
             Dim dest1 As Graphics
             Dim Temp As Bitmap
 
-            dest1 = System.Drawing.Graphics.FromHdc(GetWindowDC(hWnd))
+            Dim windowDC As Integer = GetWindowDC(hWnd)
+            dest1 = System.Drawing.Graphics.FromHdc(windowDC)
             Temp = New Bitmap(width, height, dest1)
 
             Dim dest2 As Graphics
@@ -89,6 +92,9 @@ Public Module PrintHelper
             ' Graphics objects cannot be used.
             dest1.ReleaseHdc(dc1)
             dest2.ReleaseHdc(dc2)
+            dest1.Dispose()
+            dest2.Dispose()
+            ReleaseDC(hWnd, windowDC)
 
             Return Temp
 
@@ -118,13 +124,14 @@ Public Module PrintHelper
             PrnHeight = picture.Height
 
             Dim PicAspect As Double = picture.Width / picture.Height
-            Dim PrnPageWidth As Integer = printDoc.DefaultPageSettings.PaperSize.Width
-            Dim PrnPageHeight As Integer = printDoc.DefaultPageSettings.PaperSize.Height
+            ' The paper size is given upright, so a landscape page swaps its width and height.
+            Dim PrnPageWidth As Integer = If(printDoc.DefaultPageSettings.Landscape, printDoc.DefaultPageSettings.PaperSize.Height, printDoc.DefaultPageSettings.PaperSize.Width)
+            Dim PrnPageHeight As Integer = If(printDoc.DefaultPageSettings.Landscape, printDoc.DefaultPageSettings.PaperSize.Width, printDoc.DefaultPageSettings.PaperSize.Height)
             Dim PageAspect As Double = PrnPageWidth / PrnPageHeight
 
             ' Images that fit are printed at their own size. Otherwise the image is scaled to keep
-            ' its aspect ratio. For example, 1000x500 on 850x1100 has aspect 2.0 against 0.77, so
-            ' it prints at 850x425.
+            ' its aspect ratio. For example, 2000x1000 on 850x1100 turns the page to 1100x850, and
+            ' with aspect 2.0 against 1.29 it prints at 1100x550.
             If PrnWidth <= PrnPageWidth And PrnHeight <= PrnPageHeight Then
 
                 PrnPicWidth = PrnWidth

@@ -341,6 +341,20 @@ EXPORT int32_t GetWindowDC(int32_t hWnd)
     return (int32_t)(intptr_t)dcslot[pick].copy;
 }
 
+/* 1 when hDC is a DC that GetWindowDC gave for this window, else 0; its copy stays in its slot
+ * for the window's next GetWindowDC. */
+EXPORT int32_t ReleaseDC(int32_t hWnd, int32_t hDC)
+{
+    Window w;
+    int i;
+    if (!display()) return 0;
+    w = hWnd ? outer_window((Window)(uint32_t)hWnd) : DefaultRootWindow(dpy);
+    for (i = 0; i < NSLOTS; i++)
+        if (dcslot[i].copy && (int32_t)(intptr_t)dcslot[i].copy == hDC)
+            return dcslot[i].win == w;
+    return 0;
+}
+
 /* A Graphics.GetHdc() value passed to an Integer parameter arrives as the low
  * 32 bits of the GpGraphics pointer (Mono truncates IntPtr -> Integer). The
  * full pointer is recovered by trying each writable mapping's high half, and

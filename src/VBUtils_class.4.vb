@@ -54,7 +54,7 @@ Partial Public Class VBUtils_class
         Return GetSystemMetrics(SM_CXBORDER)
     End Function
     Public Function GetBorderY() As Integer
-        Return GetSystemMetrics(SM_CXBORDER)
+        Return GetSystemMetrics(SM_CYBORDER)
     End Function
     Public Function GetFrameX() As Integer
         Return GetSystemMetrics(SM_CXFRAME)
@@ -512,6 +512,7 @@ QueryValueExError:
 
         Catch ex As Exception
             Dim msg As String = ex.Message & vbNewLine & ex.Source & vbNewLine & ex.StackTrace
+            ADMsgBox(msg, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 

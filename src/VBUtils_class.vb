@@ -183,8 +183,8 @@ Imports VBConstants
         'Set the form flag "Editing" to True, to prevent updating code interfering with the user's typing
         Editing = True
 
-        ' Only non-ASCII characters are blocked here. Every other key still reaches the textbox,
-        ' and Editing stays set.
+        ' Only non-ASCII characters and Enter are blocked here. Every other key still reaches the
+        ' textbox, and Editing stays set.
         If System.Text.RegularExpressions.Regex.IsMatch(eventArgs.KeyChar, "[^\u0000-\u007F]") Then
             'reject any non-ASCII characters
             eventArgs.Handled = True 'reject character
@@ -196,7 +196,7 @@ Imports VBConstants
             ' Enter runs the same range check and dialogs as leaving the box.
             Case System.Windows.Forms.Keys.Return 'enter key pressed. Accept number and end editing
                 Numbox_CheckandSet(Textbox, Var, UOM)
-                KeyAscii = 0
+                eventArgs.Handled = True
 
             Case System.Windows.Forms.Keys.Escape 'retrun to original value:
                 ' Escape only redisplays the variable's current value. It never writes to the

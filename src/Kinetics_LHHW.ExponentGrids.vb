@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports Infragistics.Win.UltraWinGrid
-Imports VB=Microsoft.VisualBasic
 Imports Infragistics.Win
 Partial Public Class Kinetics_LHHW
 	Inherits System.Windows.Forms.Form
@@ -13,9 +12,8 @@ Partial Public Class Kinetics_LHHW
 	''' </summary>
 	Private Sub build_DriveExp()
 		Dim MaxEntryIndex As Integer
-		Dim Exp As String
+		Dim comp As String
 		Dim EntryIndex As Integer
-		Dim dr_exp1, exp1 As Double
 		Dim grid As UltraGrid = UltraGrid2
 		
 		' With Reacno = 0 the grid is left exactly as it was.
@@ -44,9 +42,9 @@ Partial Public Class Kinetics_LHHW
 		
 		' These guards skip captions and filling when binding gave no columns, rows or cells,
 		' because Columns(1) and Rows(EntryIndex - 1) would otherwise fail.
-		If UltraGrid2.DisplayLayout.Bands(0).Columns.Count = 0 Then GoTo EventExitSub
-		If grid.Rows.Count = 0 Then GoTo EventExitSub
-		If grid.Rows(0).Cells.Count = 0 Then GoTo EventExitSub
+		If UltraGrid2.DisplayLayout.Bands(0).Columns.Count = 0 Then Exit Sub
+		If grid.Rows.Count = 0 Then Exit Sub
+		If grid.Rows(0).Cells.Count = 0 Then Exit Sub
 		'Caption the grid
 		With grid
 			.DisplayLayout.Bands(0).Columns(0).Header.Caption = "Component"
@@ -68,22 +66,18 @@ Partial Public Class Kinetics_LHHW
 			For EntryIndex = 1 To MaxEntryIndex
 				' compset is read from index 1, while grid rows start at 0, so with 3 components
 				' entries 1..3 fill rows 0..2.
-				Exp = CStr(Utils.compset.Item(EntryIndex))
-				.Rows(EntryIndex - 1).Cells("Component").Value = Exp
+				comp = CStr(Utils.compset.Item(EntryIndex))
+				.Rows(EntryIndex - 1).Cells("Component").Value = comp
 				' DrTerm = 1 shows dr_exp1 and any other value shows dr_exp2;
 				' GridDriveExp_ValidateEdit writes back by the same rule.
 				If DrTerm = 1 Then
-					dr_exp1 = ReactObj.dr_exp1(Exp, Reacno).value
-					.Rows(EntryIndex - 1).Cells("Exponent").Value = VBUtils_class.FormatAsString(dr_exp1, Utils.numform)
+					.Rows(EntryIndex - 1).Cells("Exponent").Value = VBUtils_class.FormatAsString(ReactObj.dr_exp1(comp, Reacno).value, Utils.numform)
 				Else
-					exp1 = ReactObj.dr_exp2(Exp, Reacno).value
-					.Rows(EntryIndex - 1).Cells("Exponent").Value = VBUtils_class.FormatAsString(exp1, Utils.numform)
+					.Rows(EntryIndex - 1).Cells("Exponent").Value = VBUtils_class.FormatAsString(ReactObj.dr_exp2(comp, Reacno).value, Utils.numform)
 				End If
 			Next EntryIndex
 		End With
 		VBUtils_class.ResizeGrid(UltraGrid2)
-		
-EventExitSub: 
 	End Sub
 	
 	''' <summary>
@@ -92,16 +86,16 @@ EventExitSub:
 	''' </summary>
 	Public Sub GridDriveExp_ValidateEdit(ByRef gridEdit As UltraGridCell, ByVal rowIndex As Integer, ByVal saveChanges As Boolean)
 		Dim comp As String
-		Dim sum As Object
+		Dim drexp As Object
 		
 		comp = UltraGrid2.Rows.Item(rowIndex).Cells("Component").Value.ToString
 		If gridEdit.Column.Key = "Exponent" Then
 			If DrTerm = 1 Then
-				sum = ReactObj.dr_exp1(comp, Reacno)
-				Utils.GridEdit_CheckandSet(gridEdit, sum, sum.Units, Utils.numform, saveChanges)
+				drexp = ReactObj.dr_exp1(comp, Reacno)
+				Utils.GridEdit_CheckandSet(gridEdit, drexp, drexp.Units, Utils.numform, saveChanges)
 			Else
-			    sum = ReactObj.dr_exp2(comp, Reacno)
-			    Utils.GridEdit_CheckandSet(gridEdit, sum, sum.Units, Utils.numform, saveChanges)
+				drexp = ReactObj.dr_exp2(comp, Reacno)
+				Utils.GridEdit_CheckandSet(gridEdit, drexp, drexp.Units, Utils.numform, saveChanges)
 			End If
 		End If
 	End Sub
@@ -187,12 +181,6 @@ EventExitSub:
 		ReactionKinetics.Utils = Nothing
 	End Sub
 	
-	Private Sub Kinetics_LHHW_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-		eventArgs.Cancel = Cancel
-	End Sub
-	
 	Private Sub UltraGrid1_DoubleClickCell(ByVal sender As Object, ByVal e As DoubleClickCellEventArgs) Handles UltraGrid1.DoubleClickCell
 		' Double-clicking enters edit mode only on the Coefficient column.
 		If e.Cell.Column.Key = "Coefficient" Then
@@ -214,11 +202,11 @@ EventExitSub:
 		End With
 	End Sub
 	Private Sub UltraGrid1_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles UltraGrid1.KeyDown
-		Dim args() As Integer = {1, 2}
+		Dim editColumns() As Integer = {1, 2}
 		Dim gridCell As Infragistics.Win.UltraWinGrid.UltraGridCell = Me.UltraGrid1.ActiveCell
 		If gridCell Is Nothing Then Exit Sub
 		' Key handling applies only to columns 1 and 2, so column 0 is left out.
-		If Array.IndexOf(args, gridCell.Column.Index) < 0 Then Exit Sub
+		If Array.IndexOf(editColumns, gridCell.Column.Index) < 0 Then Exit Sub
 		VBUtils_class.UltraGrid_KeyDown(gridCell, UltraGrid1, e, _saveChange)
 	End Sub
 	
@@ -243,10 +231,10 @@ EventExitSub:
 	End Sub
 	
 	Private Sub UltraGrid2_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles UltraGrid2.KeyDown
-		Dim args() As Integer = {1, 2}
+		Dim editColumns() As Integer = {1, 2}
 		Dim gridCell As Infragistics.Win.UltraWinGrid.UltraGridCell = Me.UltraGrid2.ActiveCell
 		If gridCell Is Nothing Then Exit Sub
-		If Array.IndexOf(args, gridCell.Column.Index) < 0 Then Exit Sub
+		If Array.IndexOf(editColumns, gridCell.Column.Index) < 0 Then Exit Sub
 		VBUtils_class.UltraGrid_KeyDown(gridCell, UltraGrid2, e, _saveChange_2)
 	End Sub
 	
@@ -270,10 +258,10 @@ EventExitSub:
 		End With
 	End Sub
 	Private Sub UltraGrid3_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles UltraGrid3.KeyDown
-		Dim args() As Integer = {1, 2}
+		Dim editColumns() As Integer = {1, 2}
 		Dim gridCell As Infragistics.Win.UltraWinGrid.UltraGridCell = Me.UltraGrid3.ActiveCell
 		If gridCell Is Nothing Then Exit Sub
-		If Array.IndexOf(args, gridCell.Column.Index) < 0 Then Exit Sub
+		If Array.IndexOf(editColumns, gridCell.Column.Index) < 0 Then Exit Sub
 		VBUtils_class.UltraGrid_KeyDown(gridCell, UltraGrid3, e, _saveChange_3)
 	End Sub
 	Private Sub UltraGrid3_InitializeLayout(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs) Handles UltraGrid3.InitializeLayout

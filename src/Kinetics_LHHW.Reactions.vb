@@ -5,50 +5,50 @@ Partial Public Class Kinetics_LHHW
 
 	Private Sub reac_update()
 		cbopreaction.Items.Clear()
-		Dim numterm As Object = Int(ReactObj.NR.value)
-		Dim temp_reac, sign, units As Object
-		Dim after_reac As String
+		Dim numreac As Object = Int(ReactObj.NR.value)
+		Dim reactants, coef, equation As Object
+		Dim products As String
 		Dim i As Short
 		Dim comp As Object
 		' Any nonzero Err.Number here skips the equation list; the combo then holds only "<None>"
 		' and, with multiPRID set, the reaction spec is turned off through the parent's checkbox
 		' handler.
-		If CShort(Err.Number) = 0 Then
-			For i = 1 To numterm
-				temp_reac = ""
-				after_reac = ""
+		If Err.Number = 0 Then
+			For i = 1 To numreac
+				reactants = ""
+				products = ""
 				If Not IsNothing(Utils.compset) Then
 					For Each comp In Utils.compset
 						' Int floors, so a coefficient of -0.5 becomes -1 and is listed as a plain
 						' reactant, while 0.5 becomes 0 and the component is left out. Negative
 						' means reactant, positive means product.
-						sign = Int(ReactObj.coef(comp, i).value)
-						If sign < 0 Then
-							If temp_reac <> "" Then temp_reac = temp_reac + " + "
-							If sign < -1 Then
+						coef = Int(ReactObj.coef(comp, i).value)
+						If coef < 0 Then
+							If reactants <> "" Then reactants = reactants + " + "
+							If coef < -1 Then
 								' Str pads positive numbers with a leading space. For example, A =
 								' -2 and B = 1 give " 2.A --> B", and reaction 1 is listed as " 1:
 								' 2.A --> B".
-								temp_reac = temp_reac + Str(-sign) + "." + comp
+								reactants = reactants + Str(-coef) + "." + comp
 							Else
-								temp_reac = temp_reac + comp
+								reactants = reactants + comp
 							End If
-						ElseIf sign > 0 Then
-							If after_reac <> "" Then after_reac = after_reac + " + "
-							If sign > 1 Then
-								after_reac = after_reac + Str(sign) & "." + comp
+						ElseIf coef > 0 Then
+							If products <> "" Then products = products + " + "
+							If coef > 1 Then
+								products = products + Str(coef) & "." + comp
 							Else
-								after_reac = after_reac + comp
+								products = products + comp
 							End If
 						End If
 					Next comp
 				End If
-				If temp_reac <> "" Or after_reac <> "" Then
-					units = temp_reac + " --> " + after_reac
+				If reactants <> "" Or products <> "" Then
+					equation = reactants + " --> " + products
 				Else
-					units = "<Undefined>"
+					equation = "<Undefined>"
 				End If
-				cbopreaction.Items.Add(Str(i) & ":    " + units)
+				cbopreaction.Items.Add(Str(i) & ":    " + equation)
 			Next
 			' Reacno is 1-based and must not exceed the number of items just added, or setting
 			' SelectedIndex throws.
@@ -81,24 +81,24 @@ Partial Public Class Kinetics_LHHW
 
 	Private Sub cmdHelp_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdHelp.Click
 		If ControlContext.TypeName = "KineticsEst" Then
-			Call Utils.CallHelp("ADUser", "User", 1055, "")
+			Call Utils.CallHelp(UserHelpFile, "User", 1055, "")
 		Else
-			Call Utils.CallHelp("ADRef", "Ref", 2078, "")
+			Call Utils.CallHelp(RefHelpFile, "Ref", 2078, "")
 		End If
 	End Sub
 
 	Public Sub FlexGrid_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal rowIndex As Integer, ByVal saveChanges As Boolean)
 		Dim comp As String
 		comp = UltraGrid1.Rows(rowIndex).Cells("Component").Value.ToString
-		Dim value_Renamed As Object
+		Dim variable As Object
 		' Only the Coefficient and Exponent columns write back; edits to other columns only
 		' refresh the list.
 		If gridEdit.Column.Key = "Coefficient" Then
-			value_Renamed = ReactObj.coef(comp, Reacno)
-			Call Utils.GridEdit_CheckandSet(gridEdit, value_Renamed, value_Renamed.Units, Utils.numform, saveChanges)
+			variable = ReactObj.coef(comp, Reacno)
+			Call Utils.GridEdit_CheckandSet(gridEdit, variable, variable.Units, Utils.numform, saveChanges)
 		ElseIf gridEdit.Column.Key = "Exponent" Then
-			value_Renamed = ReactObj.exponent(comp, Reacno)
-			Call Utils.GridEdit_CheckandSet(gridEdit, value_Renamed, value_Renamed.Units, Utils.numform, saveChanges)
+			variable = ReactObj.exponent(comp, Reacno)
+			Call Utils.GridEdit_CheckandSet(gridEdit, variable, variable.Units, Utils.numform, saveChanges)
 		End If
 
 		' Coefficients decide which side of the equation a component appears on, so the list is
@@ -115,14 +115,10 @@ Partial Public Class Kinetics_LHHW
 	End Sub
 
 	Private Sub txtAdTermNo_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtAdTermNo.KeyPress
-		Dim Key As Short
-
-		Key = Asc(eventArgs.KeyChar)
-
 		Call Utils.Intbox_key(txtAdTermNo, ReactObj.Resolve("NTerm"), eventArgs)
 
 		If Not Utils.Editing Then
-			If CShort(AscW(eventArgs.KeyChar)) = 13 Then
+			If AscW(eventArgs.KeyChar) = Keys.Enter Then
 				Call cboAdTerm_update()
 			End If
 		End If
@@ -174,15 +170,15 @@ Partial Public Class Kinetics_LHHW
 	End Sub
 
 	Private Sub txtpprexp_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtpprexp.KeyPress
-		Dim Temp As Short
-		Temp = Asc(eventArgs.KeyChar)
+		Dim KeyAscii As Short
+		KeyAscii = Asc(eventArgs.KeyChar)
 
 		Call Utils.Numbox_key(txtpprexp, ReactObj.pre_exp(Reacno), eventArgs, "Current Units")
 
 		' Whatever Numbox_key did to KeyChar is undone here. Only a key that was originally NUL is
 		' suppressed.
-		eventArgs.KeyChar = Chr(Temp)
-		If Temp = 0 Then
+		eventArgs.KeyChar = Chr(KeyAscii)
+		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
 	End Sub
@@ -202,9 +198,8 @@ Partial Public Class Kinetics_LHHW
 			End If
 
 			If Not e.Handled Then
-				' Enter (13) rebuilds the reaction list immediately instead of waiting for
-				' ValueChanged.
-				If CShort(AscW(e.KeyChar)) = 13 Then
+				' Enter rebuilds the reaction list immediately instead of waiting for ValueChanged.
+				If AscW(e.KeyChar) = Keys.Enter Then
 					Call reac_update()
 				End If
 			End If
@@ -232,13 +227,13 @@ Partial Public Class Kinetics_LHHW
 	End Sub
 
 	Private Sub txtptexp_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtptexp.KeyPress
-		Dim Temp As Short
-		Temp = Asc(eventArgs.KeyChar)
+		Dim KeyAscii As Short
+		KeyAscii = Asc(eventArgs.KeyChar)
 
 		Call Utils.Numbox_key(txtptexp, ReactObj.Temp_exp(Reacno), eventArgs, "Current Units")
 
-		eventArgs.KeyChar = Chr(Temp)
-		If Temp = 0 Then
+		eventArgs.KeyChar = Chr(KeyAscii)
+		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
 	End Sub
@@ -248,15 +243,15 @@ Partial Public Class Kinetics_LHHW
 	End Sub
 
 	Private Sub txtpacteng_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtpacteng.KeyPress
-		Dim Temp As Short
-		Temp = Asc(eventArgs.KeyChar)
+		Dim KeyAscii As Short
+		KeyAscii = Asc(eventArgs.KeyChar)
 
 		' Activation energy and reference temperature are checked in the unit picked in their
 		' combos; the other fields use "Current Units".
 		Call Utils.Numbox_key(txtpacteng, ReactObj.Act_energy(Reacno), eventArgs, cbopactenguom.Text)
 
-		eventArgs.KeyChar = Chr(Temp)
-		If Temp = 0 Then
+		eventArgs.KeyChar = Chr(KeyAscii)
+		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
 	End Sub
@@ -266,13 +261,13 @@ Partial Public Class Kinetics_LHHW
 	End Sub
 
 	Private Sub txtTref_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTref.KeyPress
-		Dim Temp As Short
-		Temp = Asc(eventArgs.KeyChar)
+		Dim KeyAscii As Short
+		KeyAscii = Asc(eventArgs.KeyChar)
 
 		Call Utils.Numbox_key(txtTref, ReactObj.To(Reacno), eventArgs, cboTrefuom.Text)
 
-		eventArgs.KeyChar = Chr(Temp)
-		If Temp = 0 Then
+		eventArgs.KeyChar = Chr(KeyAscii)
+		If KeyAscii = 0 Then
 			eventArgs.Handled = True
 		End If
 	End Sub

@@ -17,7 +17,7 @@ Partial Class Kinetics_LHHW
         txtHOR.Enabled = True
         cboHORuom.Enabled = True
         Dim strval As Object
-        Dim vals As String
+        Dim phase As String
         cbopreacph.Items.Clear()
         ' Known phase codes get display names and any other code is listed raw, so every valid
         ' value appears.
@@ -38,17 +38,17 @@ Partial Class Kinetics_LHHW
         ' Same mapping as the list, so the current phase matches one of the item texts.
         Select Case ReactObj.rphase(Reacno).value
             Case "L"
-                vals = "Liquid"
+                phase = "Liquid"
             Case "L1"
-                vals = "Liquid1"
+                phase = "Liquid1"
             Case "L2"
-                vals = "Liquid2"
+                phase = "Liquid2"
             Case "V"
-                vals = "Vapor"
+                phase = "Vapor"
             Case Else
-                vals = ReactObj.rphase(Reacno).value
+                phase = ReactObj.rphase(Reacno).value
         End Select
-        Utils.SetCboText(cbopreacph, vals)
+        Utils.SetCboText(cbopreacph, phase)
         cbopcbasis.Items.Clear()
         For Each strval In ReactObj.cbasis(Reacno).ValidValues
             cbopcbasis.Items.Add(strval)

@@ -14,8 +14,7 @@ Public Class Kinetics_PowerLaw
     Private Sub cbopreaction_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbopreaction.SelectedIndexChanged
 
         Dim phase_string As String
-        Dim i, j As Object
-        Dim Q1 As Object
+        Dim phase As Object
         ' Reactions are numbered from 1 and the combo index from 0. An empty selection (-1) gives
         ' reaction 0.
         Reacno = cbopreaction.SelectedIndex + 1
@@ -25,23 +24,20 @@ Public Class Kinetics_PowerLaw
         Else
             ReactionKinetics.Build_Grid(UltraGrid1, ultraDataSource, ReactObj, Reacno, Frmpwrph)
         End If
-        i = ReactObj.rphase(Reacno)
-        j = i.value
+        phase = ReactObj.rphase(Reacno).value
         ' Phase codes L, L1, L2 and V are shown as words, and any other code is shown as stored.
         ' This must stay the inverse of cbopreacph_SelectedIndexChanged and match the list built
         ' in init_reactions.
-        If j = "L" Then
+        If phase = "L" Then
             phase_string = "Liquid"
-        ElseIf j = "L1" Then
+        ElseIf phase = "L1" Then
             phase_string = "Liquid1"
-        ElseIf j = "L2" Then
+        ElseIf phase = "L2" Then
             phase_string = "Liquid2"
-        ElseIf j = "V" Then
+        ElseIf phase = "V" Then
             phase_string = "Vapor"
         Else
-
-            Q1 = ReactObj.rphase(Reacno)
-            phase_string = Q1.value
+            phase_string = ReactObj.rphase(Reacno).value
         End If
         Utils.SetCboText(cbopreacph, phase_string)
 
@@ -89,23 +85,23 @@ Public Class Kinetics_PowerLaw
 
         cbopreaction.Items.Clear()
 
-        Dim ncoefflist_Renamed As Object
+        Dim numreac As Object
         ' NR is truncated to a whole count. Zero or less adds no reactions to the list.
-        ncoefflist_Renamed = Int(ReactObj.NR.value)
-        If CShort(Err.Number) = 0 Then
+        numreac = Int(ReactObj.NR.value)
+        If Err.Number = 0 Then
             Dim rstring, rxnstring As Object
-            Dim compstring As String
+            Dim pstring As String
             Dim com, nc As Object
-            Dim nratemp As Short
-            For nratemp = 1 To ncoefflist_Renamed
+            Dim nreac As Short
+            For nreac = 1 To numreac
                 rstring = "" 'reactant
-                compstring = "" 'product
+                pstring = "" 'product
                 If Not IsNothing(Utils.compset) Then
                     For Each com In Utils.compset
                         ' Negative coefficients are reactants, positive ones are products, and
                         ' zero is left out. Int rounds down, so 0.5 is omitted and -0.5 counts as
                         ' -1.
-                        nc = Int(ReactObj.coef(com, nratemp).value)
+                        nc = Int(ReactObj.coef(com, nreac).value)
                         If nc < 0 Then
                             If rstring <> "" Then
                                 rstring = rstring + " + "
@@ -118,28 +114,28 @@ Public Class Kinetics_PowerLaw
                                 rstring = rstring + com
                             End If
                         ElseIf nc > 0 Then
-                            If compstring <> "" Then
-                                compstring = compstring & " + "
+                            If pstring <> "" Then
+                                pstring = pstring & " + "
                             End If
                             If (nc > 1) Then
-                                compstring = compstring & Str(nc) & "." + com
+                                pstring = pstring & Str(nc) & "." + com
                             Else
-                                compstring = compstring + com
+                                pstring = pstring + com
                             End If
                         End If
                     Next com
                 End If
-                If rstring <> "" Or compstring <> "" Then
-                    rxnstring = rstring + " --> " + compstring
+                If rstring <> "" Or pstring <> "" Then
+                    rxnstring = rstring + " --> " + pstring
                 Else
                     ' A reaction with every coefficient zero is listed as <Undefined>.
                     rxnstring = "<Undefined>"
                 End If
                 ' Each entry's position is its reaction number minus one, which the selection
                 ' handler relies on.
-                cbopreaction.Items.Add(Str(nratemp) & ":    " + rxnstring)
+                cbopreaction.Items.Add(Str(nreac) & ":    " + rxnstring)
 
-            Next nratemp
+            Next nreac
             ' Items.Clear leaves SelectedIndex at -1, so this assignment always changes the index.
             ' That raises cbopreaction_SelectedIndexChanged, which reloads every field for Reacno.
             cbopreaction.SelectedIndex = Reacno - 1
@@ -173,9 +169,9 @@ Public Class Kinetics_PowerLaw
     Private Sub cmdHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHelp.Click
 
         If (ControlContext.TypeName = "KineticsEst") Then
-            Utils.CallHelp("ADUser", "User", 1055, "")
+            Utils.CallHelp(UserHelpFile, "User", 1055, "")
         Else
-            Utils.CallHelp("ADRef", "Ref", 2078, "")
+            Utils.CallHelp(RefHelpFile, "Ref", 2078, "")
         End If
 
     End Sub
@@ -183,7 +179,8 @@ Public Class Kinetics_PowerLaw
 
     Public Sub FlexGrid_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal rowIndex As Integer, ByVal saveChanges As Boolean)
 
-        Dim comp, x As String
+        Dim comp As String
+        Dim isReactant As Boolean
         Dim val As Object
         'coefficients grid --> Get row and col indexes
         comp = UltraGrid1.Rows(rowIndex).Cells.Item("Component").Value.ToString()
@@ -201,11 +198,10 @@ Public Class Kinetics_PowerLaw
 
         ' The warning applies to reactants whose exponent is below 1e-10, which covers zero and
         ' negative values. It runs after either column is edited.
-        x = (ReactObj.coef(comp, Reacno).value < 0)
-        If ((x And ReactObj.exponent(comp, Reacno).value < 0.0000000001)) Then
+        isReactant = (ReactObj.coef(comp, Reacno).value < 0)
+        If ((isReactant And ReactObj.exponent(comp, Reacno).value < 0.0000000001)) Then
             VBUtils_class.ADMsgBox("Warning: Exponent should be non-zero for reactants", MsgBoxStyle.Information)
         End If
-        val = Nothing
     End Sub
 
 
@@ -237,7 +233,7 @@ Public Class Kinetics_PowerLaw
             If Reacno > ReactObj.Resolve("NR").value Then
                 Reacno = ReactObj.Resolve("NR").value
             End If
-            If Not e.Handled AndAlso CShort(AscW(e.KeyChar)) = 13 Then
+            If Not e.Handled AndAlso AscW(e.KeyChar) = Keys.Enter Then
                 reac_update()
             End If
         End If
@@ -327,10 +323,10 @@ Public Class Kinetics_PowerLaw
     End Sub
 
     Private Sub chkToterm_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkToterm.CheckStateChanged
-        chkToterm_fuction()
+        chkToterm_function()
     End Sub
 
-    Private Sub chkToterm_fuction()
+    Private Sub chkToterm_function()
         If chkToterm.CheckState = CheckState.Checked Then
             If Not GuiUpdateOnly Then
                 ReactObj.ToTerm(Reacno).value = "Yes"
@@ -350,7 +346,7 @@ Public Class Kinetics_PowerLaw
 
     Private Sub init_reactions()
 
-        Dim i, phase_string As String
+        Dim phase, phase_string As String
         'Set default reaction id if there is no other choice.
         Reacno = 1
         reac_update()
@@ -382,19 +378,17 @@ Public Class Kinetics_PowerLaw
                     cbopreacph.Items.Add(reaphase)
             End Select
         Next
-        i = ReactObj.rphase(Reacno).value
-        If i = "L" Then
+        phase = ReactObj.rphase(Reacno).value
+        If phase = "L" Then
             phase_string = "Liquid"
-        ElseIf i = "L1" Then
+        ElseIf phase = "L1" Then
             phase_string = "Liquid1"
-        ElseIf i = "L2" Then
+        ElseIf phase = "L2" Then
             phase_string = "Liquid2"
-        ElseIf i = "V" Then
+        ElseIf phase = "V" Then
             phase_string = "Vapor"
         Else
-            Dim j As Object
-            j = ReactObj.rphase(Reacno)
-            phase_string = j.value
+            phase_string = ReactObj.rphase(Reacno).value
         End If
         Utils.SetCboText(cbopreacph, phase_string)
         '**********************************************************
@@ -406,13 +400,12 @@ Public Class Kinetics_PowerLaw
         Utils.SetCboText(cbopcbasis, ReactObj.cbasis(Reacno).value)
 
         If multiPRID Then
-            Dim count, k As Short
+            Dim count As Short
             cboprid.Visible = True
             lblprid.Visible = True
             cboprid.Items.Clear()
             ' The ID list runs from 1 to the nprid value read at load.
-            k = prid
-            For count = 1 To k
+            For count = 1 To prid
                 cboprid.Items.Add(CStr(count))
             Next
             Utils.SetCboText(cboprid, cboprid.Items.Item(0).ToString)
@@ -444,7 +437,7 @@ Public Class Kinetics_PowerLaw
             chkToterm.Checked = False
         End If
 
-        chkToterm_fuction()
+        chkToterm_function()
 
         GuiUpdateOnly = False
         'Update user heat of reaction and units (3/9/04)
@@ -459,7 +452,7 @@ Public Class Kinetics_PowerLaw
     End Sub
 
     ''' <summary>
-    ''' When True, chkToterm_fuction updates only the controls and leaves ReactObj.ToTerm alone.
+    ''' When True, chkToterm_function updates only the controls and leaves ReactObj.ToTerm alone.
     ''' </summary>
     Dim GuiUpdateOnly As Boolean
 
@@ -516,12 +509,6 @@ Public Class Kinetics_PowerLaw
         ReactionKinetics.ControlContext = Nothing
         ReactionKinetics.Utils = Nothing
 
-    End Sub
-
-    Private Sub Kinetics_PowerLaw_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dim eventArgsCancel As Boolean = eventArgs.Cancel
-        Dim eventArgsCloseReason As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-        eventArgs.Cancel = eventArgsCancel
     End Sub
 
     Private Sub updnReacno_Change()

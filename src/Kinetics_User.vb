@@ -26,7 +26,7 @@ Public Class Kinetics_User
     Dim _saveChangeforUltraGrid3 As Boolean = True
 
     Private Sub cbopreaction_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbopreaction.SelectedIndexChanged
-        Dim s As String
+        Dim phase As String
         Dim myuds As New Infragistics.Win.UltraWinDataSource.UltraDataSource
         Reacno = cbopreaction.SelectedIndex + 1
         ' When the reaction is unchanged, the existing grid is updated in place. Otherwise it is
@@ -41,29 +41,29 @@ Public Class Kinetics_User
         ' cbopreacph_SelectedIndexChanged. An unknown code is shown as it is.
         Select Case ReactObj.rphase(Reacno).value
             Case "L"
-                s = "Liquid"
+                phase = "Liquid"
             Case "L1"
-                s = "Liquid1"
+                phase = "Liquid1"
             Case "L2"
-                s = "Liquid2"
+                phase = "Liquid2"
             Case "V"
-                s = "Vapor"
+                phase = "Vapor"
             Case Else
-                s = ReactObj.rphase(Reacno).value
+                phase = ReactObj.rphase(Reacno).value
         End Select
         ' If this changes the selection, cbopreacph_SelectedIndexChanged writes the mapped code
         ' back to rphase(Reacno).
-        Call Utils.SetCboText(cbopreacph, s)
+        Call Utils.SetCboText(cbopreacph, phase)
         lastReacno = Reacno
     End Sub
 
 
     Private Sub reac_update()
-        Dim i As Object
-        Dim L, prod As Object
-        Dim coef As Object, Reactant As String
-        Dim n As Short, nreac As Short
-        Dim S As Object
+        Dim numreac As Object
+        Dim equation, reactants As Object
+        Dim coef As Object, products As String
+        Dim nreac As Short
+        Dim comp As Object
 		'   Reactor or Reactor configuration has changed
 		'    Update the reac Kinetics ui to include additional or fewer reactions
 		'    Initialize all reactant and product combos
@@ -71,51 +71,51 @@ Public Class Kinetics_User
         ' NR is truncated to a whole number and becomes the number of entries in the reaction
         ' list. When Err.Number is nonzero, the list gets a single "<None>" entry and the selected
         ' reaction is not restored.
-        i = Int(ReactObj.NR.value)
+        numreac = Int(ReactObj.NR.value)
         If Err.Number = 0 Then
             ' Update all the combo boxes for the number of reactions
-            For nreac = 1 To i
-                prod = ""
-                Reactant = ""
+            For nreac = 1 To numreac
+                reactants = ""
+                products = ""
                 ' For each reaction, reset the list of components in the combo boxes
                 If Not IsNothing(Utils.compset) Then
-                    For Each S In Utils.compset
+                    For Each comp In Utils.compset
                         ' Coefficients are floored by Int before being shown, so 0.5 becomes 0 and
                         ' is left out, and -0.5 becomes -1 and shows as a bare name. Negative
                         ' coefficients go left of the arrow and positive ones go right.
-                        coef = Int(ReactObj.coef(S, nreac).value)
+                        coef = Int(ReactObj.coef(comp, nreac).value)
                         If coef < 0 Then
-                            If prod <> "" Then
-                                prod = prod + " + "
+                            If reactants <> "" Then
+                                reactants = reactants + " + "
                             End If
                             If coef < -1 Then
-                                prod = prod + Str(-coef) + "." + S
+                                reactants = reactants + Str(-coef) + "." + comp
                             Else
-                                prod = prod + S
+                                reactants = reactants + comp
                             End If
                         ElseIf coef > 0 Then
-                            If Reactant <> "" Then
-                                Reactant = Reactant & " + "
+                            If products <> "" Then
+                                products = products & " + "
                             End If
                             If coef > 1 Then
-                                Reactant = Reactant & Str(coef) & "." + S
+                                products = products & Str(coef) & "." + comp
                             Else
-                                Reactant = Reactant + S
+                                products = products + comp
                             End If
                         End If
                     Next
                 End If
-                If prod <> "" Or Reactant <> "" Then
+                If reactants <> "" Or products <> "" Then
                     ' For example, if A has -2 and B has 1, the label is " 2.A --> B". Str adds a
                     ' leading space to positive numbers. With no nonzero coefficient, the label is
                     ' "<Undefined>".
-                    L = prod + " --> " + Reactant
+                    equation = reactants + " --> " + products
                 Else
-                    L = "<Undefined>"
+                    equation = "<Undefined>"
                 End If
                 ' Items are added in reaction order, so item index + 1 is the reaction number that
                 ' cbopreaction_SelectedIndexChanged reads back.
-                cbopreaction.Items.Add(Str(nreac) & ":    " + L)
+                cbopreaction.Items.Add(Str(nreac) & ":    " + equation)
             Next nreac
         Else
             ' With several reaction IDs and no usable reaction count, the parent's reaction spec
@@ -161,16 +161,16 @@ Public Class Kinetics_User
     ''' <summary>
     ''' saveChanges is passed ByVal, so assignments to it here are not seen by the caller.
     ''' </summary>
-    Public Sub Table1_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal coloum As Integer, Row As Integer, ByVal saveChanges As Boolean)
+    Public Sub Table1_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal column As Integer, Row As Integer, ByVal saveChanges As Boolean)
         Dim gvar As Object
-        Dim Index As String
+        Dim comp As String
         ' Column 0 holds the component key used to index coef. Column 1 holds its coefficient for
         ' the current reaction.
         If UltraGrid_1.Rows(Row).Cells(0).Value IsNot Nothing Then
-            Index = UltraGrid_1.Rows(Row).Cells(0).Value.ToString
-            Select Case coloum
+            comp = UltraGrid_1.Rows(Row).Cells(0).Value.ToString
+            Select Case column
                 Case 1
-                    gvar = ReactObj.coef(Index, Reacno)
+                    gvar = ReactObj.coef(comp, Reacno)
                     Call Utils.GridEdit_CheckandSet(gridEdit, gvar, gvar.Units, Utils.numform, saveChanges)
                     ' This rebuilds the reaction labels with the new coefficient and reselects
                     ' Reacno. Because Reacno equals lastReacno, the grid takes the update-in-place
@@ -191,7 +191,7 @@ Public Class Kinetics_User
             End If
             If Not e.Handled Then
                 ' Only Enter refreshes the list, and only when Intbox_key left the key unhandled.
-                If CShort(AscW(e.KeyChar)) = Keys.Enter Then
+                If AscW(e.KeyChar) = Keys.Enter Then
                     Call reac_update()
                 End If
             End If
@@ -247,9 +247,8 @@ Public Class Kinetics_User
     End Sub
     Private Sub init_reactions()
         Dim n As Short
-        Dim valStr(2) As String, S As String, ph As Object
+        Dim phase As String, ph As Object
         'This does initialization
-        Dim ii As Object
         ' Initialize reaction number to 1
         Reacno = 1
         ' The phase combo is still empty at this point. Its items and text are filled in below.
@@ -257,8 +256,7 @@ Public Class Kinetics_User
         cbopreacph.Items.Clear()
         ' The phase choices come from reaction 1's ValidValues and are reused for every reaction.
         For Each ph In ReactObj.rphase(Reacno).ValidValues
-            ii = ph
-            Select Case ii
+            Select Case ph
                 Case "L"
                     cbopreacph.Items.Add("Liquid")
                 Case "L1"
@@ -274,17 +272,17 @@ Public Class Kinetics_User
         ph = ReactObj.rphase(Reacno).value
         Select Case ph
             Case "L"
-                S = "Liquid"
+                phase = "Liquid"
             Case "L1"
-                S = "Liquid1"
+                phase = "Liquid1"
             Case "L2"
-                S = "Liquid2"
+                phase = "Liquid2"
             Case "V"
-                S = "Vapor"
+                phase = "Vapor"
             Case Else
-                S = ReactObj.rphase(Reacno).value
+                phase = ReactObj.rphase(Reacno).value
         End Select
-        Call Utils.SetCboText(cbopreacph, S)
+        Call Utils.SetCboText(cbopreacph, phase)
         If multiPRID Then
             cboprid.Visible = True
             lblprid.Visible = True
@@ -374,14 +372,6 @@ Public Class Kinetics_User
         BlockParamGrid.Edit = Nothing
         BlockParamGrid.Form = Nothing
     End Sub
-	Private Sub Kinetics_User_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		' The close request is passed through unchanged, so closing is never cancelled here.
-		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-		
-		
-		eventArgs.Cancel = Cancel
-	End Sub
 	Private Sub updnReacno_Change()
 				' CShort rounds, so "2.6" gives 3.
 				Reacno = CShort(CDbl(txtpreacno.Text))
@@ -393,9 +383,9 @@ Public Class Kinetics_User
 	Private Sub cmdHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
 		' The help topic follows the same context test as the load handler.
 		If ControlContext.TypeName = "KineticsEst" Then
-			Call Utils.CallHelp("ADUser", "User", 101055, "")
+			Call Utils.CallHelp(UserHelpFile, "User", 101055, "")
 		Else
-			Call Utils.CallHelp("ADRef", "Ref", 102078, "")
+			Call Utils.CallHelp(RefHelpFile, "Ref", 102078, "")
 		End If
 	End Sub
 	
@@ -464,7 +454,7 @@ Public Class Kinetics_User
         Call Utils.Intbox_key(txtBNRW, ReactObj.Resolve("RELWORK"), e)
 		
 	End Sub
-	Private Sub txtBNRW_Leave(ByVal dender As System.Object, ByVal e As System.EventArgs) Handles txtBNRW.Leave
+	Private Sub txtBNRW_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBNRW.Leave
         Call Utils.Intbox_CheckandSet(txtBNRW, ReactObj.Resolve("RELWORK"))
 		
 	End Sub
@@ -574,9 +564,9 @@ Public Class Kinetics_User
         End If
     End Sub
 
-    Public Sub Table2_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal coloum As Integer, Row As Integer, ByVal saveChanges As Boolean)
+    Public Sub Table2_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal column As Integer, Row As Integer, ByVal saveChanges As Boolean)
 		Dim gvar As Object
-		Select Case coloum
+		Select Case column
 			Case 1
                 ' Row is the grid's 0-based index, so Row < NInt admits parameter numbers 1 to
                 ' NInt. For example, with NInt 2, rows 0 and 1 are stored and row 2 is blanked.
@@ -686,9 +676,9 @@ Public Class Kinetics_User
             End If
         End If
     End Sub
-    Public Sub Table3_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal coloum As Integer, Row As Integer, ByVal saveChanges As Boolean)
+    Public Sub Table3_ValidateEdit(ByRef gridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByVal column As Integer, Row As Integer, ByVal saveChanges As Boolean)
         Dim gvar As Object
-		Select Case coloum
+		Select Case column
 			Case 1
                 ' The block grid uses the same 0-based test as Table2_ValidateEdit: Row < NBInt
                 ' covers block parameters 1 to NBInt.

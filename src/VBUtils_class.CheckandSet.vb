@@ -11,7 +11,7 @@ Partial Public Class VBUtils_class
 	' it is not, warns and restores the original value, otherwise checks limits and sets var
 	' to the value in the grid cell
 	Public Sub GridEdit_CheckandSet(ByRef GridEdit As Infragistics.Win.UltraWinGrid.UltraGridCell, ByRef Var As Object, ByVal UOM As String, ByVal format As String, ByVal saveChanges As Boolean)
-		Dim temp As Double, Value As Double
+		Dim newlimit As Double, Value As Double
 		Dim response As Short, strnewlimit As String
 
 		' Without saveChanges the edit is discarded: the cell shows the current value again and no
@@ -47,16 +47,15 @@ Partial Public Class VBUtils_class
 						' The new lower limit may not exceed the upper limit or the typed value.
 						' With Lower 10, Upper 100 and 5 typed, a limit of 3 is accepted and 5 is
 						' stored, while 7 is rejected.
-						If Double.TryParse(strnewlimit, temp) Then
-							'UPGRADE_WARNING: Couldn't resolve default property of object temp. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-							If temp > Var.Upper(UOM) OrElse temp > Value Then
+						If Double.TryParse(strnewlimit, newlimit) Then
+							If newlimit > Var.Upper(UOM) OrElse newlimit > Value Then
 								ADMsgBox("Limit is too high, giving up", vbExclamation, Nothing)
 								GridEdit.Value = FormatDouble(Var.value(UOM), format)
 								Exit Sub
 							Else
 								' The limit is widened before the value is written, so the value
 								' lies inside the new range when it is set.
-								Var.Lower(UOM) = temp
+								Var.Lower(UOM) = newlimit
 								Var.value(UOM) = Value
 								Exit Sub
 							End If
@@ -89,15 +88,13 @@ Partial Public Class VBUtils_class
 						' The new upper limit must be at least the lower limit and the typed
 						' value. With Upper 100 and 150 typed, a limit of 200 is accepted and 120
 						' is rejected.
-						If Double.TryParse(strnewlimit, temp) Then
-							'UPGRADE_WARNING: Couldn't resolve default property of object temp. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-							If temp < Var.Lower(UOM) Or temp < Value Then
+						If Double.TryParse(strnewlimit, newlimit) Then
+							If newlimit < Var.Lower(UOM) Or newlimit < Value Then
 								ADMsgBox("Limit is too low, giving up", vbExclamation, Nothing)
 								GridEdit.Value = FormatDouble(Var.value(UOM), format)
 								Exit Sub
 							Else
-								'UPGRADE_WARNING: Couldn't resolve default property of object temp. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-								Var.Upper(UOM) = temp
+								Var.Upper(UOM) = newlimit
 								Var.value(UOM) = Value
 								Exit Sub
 							End If
@@ -132,10 +129,10 @@ Partial Public Class VBUtils_class
 	End Sub
 
 	'Description of Numbox_CheckandSet_lim
-	'Sub Numbox_CheckandSet_lim - Checks if value in grid cell Textbox is numeric and
+	'Sub Numbox_CheckandSet_lim - Checks if the value in GridCell is numeric and
 	' within low and high. If it is, sets var to the value, otherwise warns and
 	' restores the original value or sets the value to the limit.
-	Public Sub Numbox_CheckandSet_lim(ByRef Textbox As Infragistics.Win.UltraWinGrid.UltraGridCell, ByRef Var As Object, ByRef UOM As String, ByRef low As Double, ByRef high As Double, ByVal saveChanges As Boolean)
+	Public Sub Numbox_CheckandSet_lim(ByRef GridCell As Infragistics.Win.UltraWinGrid.UltraGridCell, ByRef Var As Object, ByRef UOM As String, ByRef low As Double, ByRef high As Double, ByVal saveChanges As Boolean)
 		Dim Value As Double
 		Dim response As Short
 
@@ -145,13 +142,13 @@ Partial Public Class VBUtils_class
 
 		If Not saveChanges Then
 			'restore the original text
-			Textbox.Value = FormatAsString(Var.value(UOM), numform)
+			GridCell.Value = FormatAsString(Var.value(UOM), numform)
 			Exit Sub
 		End If
 
 		Editing = False
-		If IsNumeric(Textbox.Value) Then
-			Value = CDbl(Textbox.Value)
+		If IsNumeric(GridCell.Value) Then
+			Value = CDbl(GridCell.Value)
 			' low and high come from the caller and are not the variable's own limits, which this
 			' routine never changes.
 			If Value < low Then
@@ -160,11 +157,11 @@ Partial Public Class VBUtils_class
 				response = ADMsgBox("Value is below lower limit of " & Str(low) & vbCr & vbCr & "OK       - will set value to limit" & vbCr & "Cancel - will reset to the original value", MsgBoxStyle.OkCancel, "Configure PSV Unit")
 				Select Case response
 					Case vbOK
-						Textbox.Value = Str(low)
+						GridCell.Value = Str(low)
 						Var.value(UOM) = low
 						Exit Sub
 					Case vbCancel
-						Textbox.Value = FormatAsString(Var.value(UOM), numform)
+						GridCell.Value = FormatAsString(Var.value(UOM), numform)
 						Exit Sub 'stays same as old value
 				End Select
 			ElseIf Value > high Then
@@ -173,12 +170,12 @@ Partial Public Class VBUtils_class
 				response = ADMsgBox("Value is above upper limit of " & Str(high) & vbCr & vbCr & "OK       - will set value to limit" & vbCr & "Cancel - will reset to the original value", MsgBoxStyle.OkCancel, "Configure PSV Unit")
 				Select Case response
 					Case vbOK
-						Textbox.Value = FormatAsString(Str(high), numform)
+						GridCell.Value = FormatAsString(Str(high), numform)
 						Var.value(UOM) = high
 						Exit Sub
 					Case vbCancel
 						'undo the change by changing it back to formatted old value
-						Textbox.Value = FormatAsString(Var.value(UOM), numform)
+						GridCell.Value = FormatAsString(Var.value(UOM), numform)
 						Exit Sub
 				End Select
 			Else
@@ -191,13 +188,13 @@ Partial Public Class VBUtils_class
 				End If
 				' Clearing first means the next assignment always changes the cell, even when the
 				' formatted text is the same.
-				Textbox.Value = ""
-				Textbox.Value = FormatAsString(Var.value(UOM), numform)
+				GridCell.Value = ""
+				GridCell.Value = FormatAsString(Var.value(UOM), numform)
 			End If
 		Else
 			ADMsgBox("The value you have entered is not numeric", vbExclamation, Nothing)
-			Textbox.Value = FormatAsString(Var.value(UOM), numform)
-			Textbox.Refresh()
+			GridCell.Value = FormatAsString(Var.value(UOM), numform)
+			GridCell.Refresh()
 		End If
 
 	End Sub
@@ -232,7 +229,7 @@ Partial Public Class VBUtils_class
 			e.Handled = True
 			Exit Sub
 		End If
-		Select Case CShort(AscW(e.KeyChar))
+		Select Case AscW(e.KeyChar)
 			Case VK_RETURN
 				' Enter validates at once instead of waiting for the box to lose focus.
 				Intbox_CheckandSet(Textbox, Var)
@@ -250,14 +247,14 @@ Partial Public Class VBUtils_class
 			e.Handled = True
 			Exit Sub
 		End If
-		Select Case CShort(AscW(e.KeyChar))
+		Select Case AscW(e.KeyChar)
 			Case VK_RETURN
 				NumericUpDown_CheckandSet(Textbox, Var)
 			Case VK_ESCAPE
 				'Undo
 				Textbox.Text = CStr(Var.value)
 			' Backspace is let through so the numeric filter below does not block deleting.
-			Case 8 'backspace
+			Case VK_BACK
 			Case Else
 				' Each key is tested on its own, so only characters that IsNumeric accepts by
 				' themselves get through.

@@ -9,9 +9,9 @@ Partial Public Class VBUtils_class
     Public Sub Grid_CheckandSet(ByRef Grid As Object, ByRef Row As Integer, ByRef Col As Integer, ByRef Var As Object, ByRef UOM As String, ByRef Cancel As Boolean)
         Cancel = False
         If IsNumeric(Grid.EditText) Then
-            Dim olddbl As Double = Grid.EditText
+            Dim inputdbl As Double = Grid.EditText
             ' The comparisons are strict, so a value exactly at a limit counts as in range.
-            If olddbl < Var.Lower(UOM) Then
+            If inputdbl < Var.Lower(UOM) Then
                 Grid.SetFocus()
                 Grid.Select(Row, Col)
                 Select Case ADMsgBox("Value is below lower limit of " & Str(Var.Lower(UOM)) & vbCr & vbCr & _
@@ -24,10 +24,10 @@ Partial Public Class VBUtils_class
                         Grid.EditText = FormatAsString(Var.Lower(UOM), numform)
                         Var.value = Var.Lower
                     Case vbNo
-                        Dim newdbl As Double
+                        Dim limitdbl As Double
                         ' A cancelled input box gives "", which, like other text that is not a
                         ' number, leaves the value as it was.
-                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), newdbl) Then
+                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), limitdbl) Then
                             ADMsgBox("Input is invalid, giving up", vbExclamation)
                             Grid.EditText = FormatAsString(Var.value(UOM), numform)
                             Exit Sub
@@ -35,19 +35,19 @@ Partial Public Class VBUtils_class
                         ' The new lower limit must not exceed the upper limit or the typed value.
                         ' Example: lower 10, typed 5; entering 4 is accepted, entering 6 is
                         ' refused.
-                        If newdbl > Var.Upper(UOM) Or newdbl > olddbl Then
+                        If limitdbl > Var.Upper(UOM) Or limitdbl > inputdbl Then
                             ADMsgBox("Limit is too high, giving up", vbExclamation)
                             Grid.EditText = FormatAsString(Var.value(UOM), numform)
                             Exit Sub
                         End If
                         ' The limit is widened before the value is stored, so the value lies
                         ' within the range.
-                        Var.Lower(UOM) = newdbl
-                        Var.value(UOM) = olddbl
+                        Var.Lower(UOM) = limitdbl
+                        Var.value(UOM) = inputdbl
                     Case vbCancel
                         Cancel = True
                 End Select
-            ElseIf olddbl > Var.Upper(UOM) Then
+            ElseIf inputdbl > Var.Upper(UOM) Then
                 Grid.SetFocus()
                 Grid.Select(Row, Col)
                 Select Case ADMsgBox("Value is above upper limit of " & Str(Var.Upper(UOM)) & vbCr & vbCr & _
@@ -60,27 +60,27 @@ Partial Public Class VBUtils_class
                         Grid.EditText = FormatAsString(Var.Upper(UOM), numform)
                         Var.value = Var.Upper
                     Case vbNo
-                        Dim newdbl As Double
-                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), newdbl) Then
+                        Dim limitdbl As Double
+                        If Not Double.TryParse(InputBox("Enter new limit:", "Enter new limit"), limitdbl) Then
                             ADMsgBox("Input is invalid, giving up", vbExclamation)
                             Grid.EditText = FormatAsString(Var.value(UOM), numform)
                             Exit Sub
                         End If
                         ' This mirrors the lower-limit check: the new upper limit must be at least
                         ' the current lower limit and the typed value.
-                        If newdbl < Var.Lower(UOM) Or newdbl < olddbl Then
+                        If limitdbl < Var.Lower(UOM) Or limitdbl < inputdbl Then
                             ADMsgBox("Limit is too low, giving up", vbExclamation)
                             Grid.EditText = FormatAsString(Var.value(UOM), numform)
                             Exit Sub
                         End If
-                        Var.Upper(UOM) = newdbl
-                        Var.value(UOM) = olddbl
+                        Var.Upper(UOM) = limitdbl
+                        Var.value(UOM) = inputdbl
                     Case vbCancel
                         Cancel = True
                 End Select
             Else
-                If Var.value(UOM) <> olddbl Then
-                    Var.value(UOM) = olddbl
+                If Var.value(UOM) <> inputdbl Then
+                    Var.value(UOM) = inputdbl
                 End If
                 ' The cell is rewritten with numform even when the value is unchanged, so it
                 ' always shows the formatted stored value.

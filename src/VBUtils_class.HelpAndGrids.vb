@@ -70,7 +70,6 @@ Partial Public Class VBUtils_class
     ' files.
     Public Sub CallHelp(ByRef Help_File As String, ByRef Help_Window As String, ByRef Help_ID As Integer, ByRef Form_Name As String)
         Dim strHelpFileAndWindow As String
-        Dim nResult As Integer
 
         ' Both a file and a nonzero ID are required; otherwise only the message is shown.
         If Help_File <> "" And Help_ID <> 0 Then
@@ -82,7 +81,7 @@ Partial Public Class VBUtils_class
                 strHelpFileAndWindow = strHelpFileAndWindow & ">" & Help_Window
             End If
             ' use Html help engine
-            HtmlHelp(nResult, strHelpFileAndWindow, HH_HELP_CONTEXT, Help_ID)
+            HtmlHelp(0, strHelpFileAndWindow, HH_HELP_CONTEXT, Help_ID)
         Else
             ADMsgBox("No help is currently available", MsgBoxStyle.Exclamation, Form_Name)
         End If
@@ -125,22 +124,14 @@ Partial Public Class VBUtils_class
 
     ' Returns Success
     Function ReposWindow(ByRef hWnd As Integer, ByRef Left_Renamed As Integer, ByRef Top As Integer, ByRef Width As Integer, ByRef Height As Integer) As Boolean
-        Dim lReturn As Integer
-
-
-        lReturn = SetWindowPos(hWnd, 0, Left_Renamed, Top, Width, Height, SWP_NOZORDER)
         ' SetWindowPos returns nonzero on success, which CBool maps to True.
-        ReposWindow = CBool(lReturn)
+        ReposWindow = CBool(SetWindowPos(hWnd, 0, Left_Renamed, Top, Width, Height, SWP_NOZORDER))
     End Function
 
     Function ReposWindowNP(ByRef hWnd As Integer, ByRef Width As Integer, ByRef Height As Integer) As Boolean
-
-        Dim lReturn As Integer
-
         ' SWP_NOMOVE makes SetWindowPos ignore the 0,0 position, and SWP_NOZORDER ignores the
         ' insert-after handle, so only the size changes.
-        lReturn = SetWindowPos(hWnd, 0, 0, 0, Width, Height, SWP_NOZORDER Or SWP_NOMOVE)
-        ReposWindowNP = CBool(lReturn)
+        ReposWindowNP = CBool(SetWindowPos(hWnd, 0, 0, 0, Width, Height, SWP_NOZORDER Or SWP_NOMOVE))
     End Function
 
     Public Shared Sub DisplayError(ByRef Title As String)
@@ -155,7 +146,6 @@ Partial Public Class VBUtils_class
         Dim hwnd_ocx As Integer
         Dim nWidth As Integer
         Dim nHeight As Integer
-        Dim ulRet As Integer
 
         On Error Resume Next
 
@@ -174,9 +164,8 @@ Partial Public Class VBUtils_class
         '   bars.  A more robust version of this code would compare the OCX
         '   window size with the form size to determine if scroll bars might
         '   be needed.
-        ulRet = ReposWindowNP(hwnd_ocx, nWidth, nHeight)
-        ' Success depends only on Err; the Boolean from ReposWindowNP is stored but not
-        ' checked.
+        ReposWindowNP(hwnd_ocx, nWidth, nHeight)
+        ' Success depends only on Err; the Boolean from ReposWindowNP is not checked.
         If Err.Number Then
             ADMsgBox("Error number: " & Err.Number & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "FitOCXWin")
             FitOCXWin = False
@@ -307,7 +296,7 @@ QueryValueExError:
             End If
         End If
         ' & "" passes "" when no version was found (helpdirfile is Nothing): it opens nothing.
-        Call HtmlHelp(0&, helpdirfile & "", HH_HELP_CONTEXT, Help_ID)
+        Call HtmlHelp(0, helpdirfile & "", HH_HELP_CONTEXT, Help_ID)
     End Sub
 
     Public Shared Function FormatAsString(value As Object, strFormat As String) As String
@@ -430,15 +419,15 @@ QueryValueExError:
     ''' pass &amp;H1, and the second adds &amp;H2.
     ''' </summary>
     Public Shared Sub PressKey(ByVal keyCode As Byte)
-        Const keyEventKeyDown As Int32 = &H1
+        Const keyEventExtendedKey As Int32 = &H1
         Const keyEventKeyUp As Int32 = &H2
 
 
         ' Press the key
-        keybd_event(keyCode, &H45, keyEventKeyDown, 0)
+        keybd_event(keyCode, &H45, keyEventExtendedKey, 0)
 
         ' Release the key
-        keybd_event(keyCode, &H45, keyEventKeyDown Or keyEventKeyUp, 0)
+        keybd_event(keyCode, &H45, keyEventExtendedKey Or keyEventKeyUp, 0)
     End Sub
 
     Public Delegate Sub ComOper()
@@ -493,15 +482,13 @@ QueryValueExError:
     Public Shared Sub Grid_CopyHander(grid As UltraGrid)
 
         Try
-            Dim col As Integer
             With grid
                 ' Each selected column header is expanded into that column's cell in every
                 ' top-level row, so Copy takes whole columns.
                 If .Selected.Columns.Count > 0 Then
                     For Each row As UltraGridRow In .Rows
-                        For Each Column As Infragistics.Win.UltraWinGrid.ColumnHeader In .Selected.Columns
-                            col = Column.Column.Index
-                            row.Cells(col).Selected = True
+                        For Each header As Infragistics.Win.UltraWinGrid.ColumnHeader In .Selected.Columns
+                            row.Cells(header.Column.Index).Selected = True
                         Next
                     Next
                 End If
@@ -517,17 +504,16 @@ QueryValueExError:
     End Sub
 
     Public Shared Function SetDropdownList([var] As Object) As Infragistics.Win.ValueList
-        Dim uow As Object
-        Dim vlOwner As New Infragistics.Win.ValueList
-        Dim uom_lst As Object = [var]
+        Dim uom As Object
+        Dim valueList As New Infragistics.Win.ValueList
         ' Late bound: a var without ValidValues throws here. No item is preselected.
-        For Each uow In uom_lst.ValidValues("units")
-            vlOwner.ValueListItems.Add(uow.ToString())
+        For Each uom In [var].ValidValues("units")
+            valueList.ValueListItems.Add(uom.ToString())
         Next
         ' Background color of row should be the same as
         ' that of other controls
-        vlOwner.Appearance.BackColor = System.Drawing.SystemColors.Control
-        vlOwner.Appearance.FontData.Name = "Microsoft Sans Serif"
-        Return vlOwner
+        valueList.Appearance.BackColor = System.Drawing.SystemColors.Control
+        valueList.Appearance.FontData.Name = "Microsoft Sans Serif"
+        Return valueList
     End Function
 End Class

@@ -172,9 +172,7 @@ Imports VBConstants
 
     Public Sub UpdateUOM(ByRef Variable As Object, ByRef TxtBox As TextBox)
 
-        Dim UnitName As String
-        UnitName = Variable.Units
-        TxtBox.Text = UnitName
+        TxtBox.Text = Variable.Units
 
     End Sub
 
@@ -198,7 +196,7 @@ Imports VBConstants
                 Numbox_CheckandSet(Textbox, Var, UOM)
                 eventArgs.Handled = True
 
-            Case System.Windows.Forms.Keys.Escape 'retrun to original value:
+            Case System.Windows.Forms.Keys.Escape 'return to original value:
                 ' Escape only redisplays the variable's current value. It never writes to the
                 ' variable.
                 Textbox.Text = FormatAsString(Var.value(UOM), numform)
@@ -225,7 +223,7 @@ Imports VBConstants
             Editing = False
 
             Dim InputValue As Double
-            Dim DXInput As Double
+            Dim NewLimit As Double
             Dim LimitInput As String
             If IsNumeric(Textbox.Text) Then
                 InputValue = Textbox.Text
@@ -237,22 +235,22 @@ Imports VBConstants
                             & vbCr & vbCr & "Yes      - will set value to limit" _
                             & vbCr & "No       - will allow you to change the limit" _
                             & vbCr & "Cancel - will reset to the original value", MsgBoxStyle.YesNoCancel, "Value outside range")
-                        Case DialogResult.Yes
+                        Case MsgBoxResult.Yes
                             'set to lower bound:
                             Textbox.Text = FormatAsString(Var.Lower(UOM), numform)
                             Var.value() = Var.Lower
                             Exit Sub
-                        Case DialogResult.No
+                        Case MsgBoxResult.No
                             LimitInput = InputBox("Enter new limit:", "Enter new limit")
                             ' An empty reply means nothing was entered or the box was cancelled,
                             ' so the original value is shown again.
                             If LimitInput <> "" Then
                                 If IsNumeric(LimitInput) Then
-                                    DXInput = LimitInput
+                                    NewLimit = LimitInput
                                     ' The new lower limit must not exceed the upper limit or the
                                     ' typed value. For example, with input 5, lower 10 and upper
                                     ' 100, a new limit of 3 is accepted but 7 is rejected.
-                                    If DXInput > Var.Upper(UOM) Or DXInput > InputValue Then
+                                    If NewLimit > Var.Upper(UOM) Or NewLimit > InputValue Then
                                         ADMsgBox("Limit is too high, giving up", MsgBoxStyle.Exclamation)
                                         Textbox.Text = FormatAsString(Var.value(UOM), numform)
                                         Exit Sub
@@ -260,7 +258,7 @@ Imports VBConstants
                                         ' The limit is lowered before the value is set, so the
                                         ' typed value is already inside the bounds when it is
                                         ' assigned.
-                                        Var.Lower(UOM) = DXInput
+                                        Var.Lower(UOM) = NewLimit
                                         Var.value(UOM) = InputValue
                                     End If
                                 Else
@@ -288,11 +286,11 @@ Imports VBConstants
                             LimitInput = InputBox("Enter new limit:", "Enter new limit")
                             If LimitInput <> "" Then
                                 If IsNumeric(LimitInput) Then
-                                    DXInput = LimitInput
+                                    NewLimit = LimitInput
                                     ' The new upper limit must not be below the lower limit or the
                                     ' typed value. For example, with input 150, lower 0 and upper
                                     ' 100, a new limit of 200 is accepted but 120 is rejected.
-                                    If DXInput < Var.Lower(UOM) Or DXInput < InputValue Then
+                                    If NewLimit < Var.Lower(UOM) Or NewLimit < InputValue Then
                                         ADMsgBox("Limit is too low, giving up", MsgBoxStyle.Exclamation)
                                         Textbox.Text = FormatAsString(Var.value(UOM), numform)
                                         Exit Sub
@@ -300,7 +298,7 @@ Imports VBConstants
                                         ' The limit is raised before the value is set, so the
                                         ' typed value is already inside the bounds when it is
                                         ' assigned.
-                                        Var.Upper(UOM) = DXInput
+                                        Var.Upper(UOM) = NewLimit
                                         Var.value(UOM) = InputValue
                                     End If
                                 Else

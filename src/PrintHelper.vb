@@ -73,30 +73,30 @@ Public Module PrintHelper
             width = myRect.Right - myRect.Left
             height = myRect.Bottom - myRect.Top
 
-            Dim dest1 As Graphics
-            Dim Temp As Bitmap
+            Dim windowGraphics As Graphics
+            Dim bmp As Bitmap
 
             Dim windowDC As Integer = GetWindowDC(hWnd)
-            dest1 = System.Drawing.Graphics.FromHdc(windowDC)
-            Temp = New Bitmap(width, height, dest1)
+            windowGraphics = System.Drawing.Graphics.FromHdc(windowDC)
+            bmp = New Bitmap(width, height, windowGraphics)
 
-            Dim dest2 As Graphics
-            dest2 = Graphics.FromImage(Temp)
+            Dim bitmapGraphics As Graphics
+            bitmapGraphics = Graphics.FromImage(bmp)
 
-            Dim dc1 As IntPtr = dest1.GetHdc()
-            Dim dc2 As IntPtr = dest2.GetHdc()
+            Dim srcDC As IntPtr = windowGraphics.GetHdc()
+            Dim destDC As IntPtr = bitmapGraphics.GetHdc()
 
-            BitBlt(dc2, 0, 0, width, height, dc1, 0, 0, &HCC0020)
+            BitBlt(destDC, 0, 0, width, height, srcDC, 0, 0, CopyPixelOperation.SourceCopy)
 
             ' Both DCs are released before the bitmap is returned. While an HDC is held, the
             ' Graphics objects cannot be used.
-            dest1.ReleaseHdc(dc1)
-            dest2.ReleaseHdc(dc2)
-            dest1.Dispose()
-            dest2.Dispose()
+            windowGraphics.ReleaseHdc(srcDC)
+            bitmapGraphics.ReleaseHdc(destDC)
+            windowGraphics.Dispose()
+            bitmapGraphics.Dispose()
             ReleaseDC(hWnd, windowDC)
 
-            Return Temp
+            Return bmp
 
         Catch ex As Exception
 

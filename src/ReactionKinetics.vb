@@ -102,14 +102,14 @@ Friend Module ReactionKinetics
                         If numColumns = 2 Then 'reaction has coefficients only
                             ' The columns are typed String, so each value is stored as text
                             ' formatted with Utils.numform, not as a number.
-                            Dim dCoef As [Double] = ReactObj.coef(comp, Reacno).value
+                            Dim dCoef As Double = ReactObj.coef(comp, Reacno).value
                             .Cells.Item("Coefficient").Value = VBUtils_class.FormatAsString(dCoef, Utils.numform)
                         ElseIf numColumns = 3 Then 'reaction has both coefficients and exponents
                             'set the coefficients
-                            Dim dCoef As [Double] = ReactObj.coef(comp, Reacno).value
+                            Dim dCoef As Double = ReactObj.coef(comp, Reacno).value
                             .Cells.Item("Coefficient").Value = VBUtils_class.FormatAsString(dCoef, Utils.numform)
                             'set the exponents
-                            Dim dEx As [Double] = ReactObj.exponent(comp, Reacno).value
+                            Dim dEx As Double = ReactObj.exponent(comp, Reacno).value
                             .Cells.Item("Exponent").Value = VBUtils_class.FormatAsString(dEx, Utils.numform)
                         End If
                     End With
@@ -141,12 +141,12 @@ Friend Module ReactionKinetics
                     ' Rows are matched to components by position only. A change in compset order
                     ' or count since the build would put values on the wrong rows.
                     For Each comp In Utils.compset
-                        Dim dCoef As [Double] = ReactObj.coef(comp, Reacno).value
+                        Dim dCoef As Double = ReactObj.coef(comp, Reacno).value
                         .Rows(iy - 1).Cells.Item("Coefficient").Value = VBUtils_class.FormatAsString(dCoef, Utils.numform)
                         '
                         ' numColumns=3: reaction exponents only used for non-LHHW reactions.
                         If .DisplayLayout.Bands(0).Columns.Count = 3 Then
-                            Dim dEx As [Double] = ReactObj.exponent(comp, Reacno).value
+                            Dim dEx As Double = ReactObj.exponent(comp, Reacno).value
                             .Rows(iy - 1).Cells.Item("Exponent").Value = VBUtils_class.FormatAsString(dEx, Utils.numform)
                         End If
                         iy = iy + 1

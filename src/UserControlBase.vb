@@ -51,7 +51,7 @@ Public Class UserControlBase
     End Property
 
     ''' <summary>
-    ''' Raised when the control is being showned.
+    ''' Raised when the control is being shown.
     ''' </summary>
     ''' <remarks></remarks>
     Protected Overridable Sub UserControl_Show()
@@ -88,16 +88,12 @@ Public Class UserControlBase
     ''' Launches help.
     ''' </summary>
     Public Overridable Sub OpenHelp()
-        Dim strProc As String
-        Dim WinTitle As String
         Try
-            WinTitle = strHelpWin
-            CallHelp2(ControlContext, HelpFile, "", HelpID, WinTitle)
+            CallHelp2(ControlContext, HelpFile, "", HelpID, strHelpWin)
         Catch
             ' Any failure to open help is reported with this procedure name rather than thrown to
             ' the caller.
-            strProc = "OpenHelp"
-            DisplayError(strProc)
+            DisplayError("OpenHelp")
         End Try
     End Sub
 

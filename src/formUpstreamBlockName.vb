@@ -61,9 +61,7 @@ Public Class formUpstreamBlockName
 		End If
 	End Sub
 	Private Sub TxtName_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles txtName.KeyDown
-		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
-		If KeyCode = 13 Then
+		If eventArgs.KeyCode = Keys.Return Then
 			' Enter on an empty box is ignored, matching the disabled OK button.
 			If txtname.text = "" Then Exit Sub
 			Call cmdOK_Click(cmdOK, New System.EventArgs())
